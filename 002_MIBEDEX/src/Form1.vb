@@ -105,7 +105,36 @@ Partial Friend Class Form1
 #End Region
 
 #Region "フォームロード"
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim idx As Integer
+        Dim btn As Button
 
+        stMyVsn = Application.ProductVersion
+        ReDim stLinks(0)
+
+        ' The run buttons share the QrunApp handlers, joined here by name.
+        For idx = 1 To 10
+            btn = QrunButton(idx)
+            AddHandler btn.Click, AddressOf QrunApp_Click
+            AddHandler btn.Enter, AddressOf QrunApp_Enter
+            AddHandler btn.MouseDown, AddressOf QrunApp_MouseDown
+            AddHandler btn.LostFocus, AddressOf QrunApp_LostFocus
+            AddHandler btn.MouseHover, AddressOf QrunApp_MouseHover
+        Next
+
+        Call pbsbGetOSInfo()
+        Call pvsbGetParams_DispBtns()
+
+        If strAutoCheckDlUpdate = "1" Then
+            Call pbsbCheckDlVersionUp()
+            Call pvsbDispDlAutoCheckInfo()
+        End If
+
+        ' ｵﾌﾟｼｮﾝ is shown only while a converter is installed.
+        strWRK = My.Application.Info.DirectoryPath & "\System\Optional\"
+        mnbar_QOPT.Visible = Dir(strWRK & strConvertDBR) <> "" Or Dir(strWRK & strConvertDBK) <> "" Or
+                             Dir(strWRK & strConvertDBB) <> "" Or Dir(strWRK & strConvertDBZ) <> ""
+    End Sub
 
 #End Region
 
@@ -119,7 +148,9 @@ Partial Friend Class Form1
 #End Region
 
 #Region "クローズボタン"
-
+    Private Sub QClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QClose.Click
+        Me.Close()
+    End Sub
 #End Region
 
 #Region "Quit(mousedown)"
@@ -148,11 +179,119 @@ Partial Friend Class Form1
 #End Region
 
 #Region "OP通常（間接）"
+    ' The application is running while its lock file exists.
+    Private Function pvfncGetDoubleRun(ByVal strPath As String) As Boolean
+        pvfncGetDoubleRun = Dir(pbfbcGetldbName(strPath)) <> ""
+    End Function
 
+    ' A shortcut named after the application starts Access on it with the runtime arguments.
+    Private Sub pvsbSetLinkAndRun(ByVal strPath As String, ByVal strAlikeTitle As String, ByVal strIcon As String, ByVal winStyle As Integer)
+        Dim objShell As Object
+        Dim objLink As Object
+        Dim strLink As String = My.Application.Info.DirectoryPath & "\" & strAlikeTitle & ".lnk"
+        Dim syspath As String = Strings.Left(strPath, InStrRev(strPath, "\", , CompareMethod.Text) - 1)
+
+        objShell = CreateObject("WScript.Shell")
+        objLink = objShell.CreateShortcut(strLink)
+        objLink.TargetPath = AccessPath
+        objLink.Arguments = "/runtime """ & strPath & """ /nostartup /user " & strMyUsr & " /pwd " & strMyPwd &
+                            " /wrkgrp """ & syspath & "\" & strSysMdw & """"
+        If strIcon <> "" Then objLink.IconLocation = strIcon
+        objLink.Save()
+
+        ReDim Preserve stLinks(UBound(stLinks) + 1)
+        stLinks(UBound(stLinks)) = strLink
+
+        objShell.Run("""" & strLink & """", winStyle, False)
+        objLink = Nothing
+        objShell = Nothing
+    End Sub
 #End Region
 
 #Region "Search"
+    ' Looks for the file's name in its folder, and below it when bSubFolders is True. Each hit goes
+    ' into asResult at the next index; the result is True when the folder could be searched.
+    Private Function SchFile(ByVal objFSO As Object, ByVal sFile As String, ByVal bSubFolders As Boolean,
+                             ByRef asResult() As String, ByRef iCount As Integer, ByVal lblMsg As Label) As Boolean
+        Dim sFolder As String = objFSO.GetParentFolderName(sFile)
+        Dim sName As String = objFSO.GetFileName(sFile)
+        Dim objFolder As Object
+        Dim objItem As Object
 
+        SchFile = False
+        If Not objFSO.FolderExists(sFolder) Then Exit Function
+        objFolder = objFSO.GetFolder(sFolder)
+        lblMsg.Text = sFolder
+        lblMsg.Refresh()
+
+        For Each objItem In objFolder.Files
+            If StrComp(objItem.Name, sName, CompareMethod.Text) = 0 Then
+                iCount = iCount + 1
+                asResult(iCount) = objItem.Path
+            End If
+        Next
+        If bSubFolders Then
+            For Each objItem In objFolder.SubFolders
+                SchFile(objFSO, objItem.Path & "\" & sName, True, asResult, iCount, lblMsg)
+            Next
+        End If
+        SchFile = True
+    End Function
+
+    Private Function SearchAccess(ByVal strName As String) As String
+        Dim dlg As New OpenFileDialog
+        dlg.Filter = strName & "|" & strName
+        SearchAccess = ""
+        If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+            SearchAccess = dlg.FileName
+        End If
+    End Function
+
+    ' The applications of settingApps.inf found below the chosen folder fill slots 1 to 10.
+    Private Function sbSearchApps(ByRef strGrandParentFolder As String) As Boolean
+        Dim objFSO As Object = CreateObject("Scripting.FileSystemObject")
+        Dim strDir As String = ""
+        Dim strLine As String
+        Dim strResult(999) As String
+        Dim iCount As Integer
+        Dim strName As String = "", strDb As String = "", strIcon As String = "", strKey As String = ""
+        Dim strColor As String = "", strVsn As String = ""
+        Dim strNm(10) As String, strDbs(10) As String, strIco(10) As String, strKy(10) As String
+        Dim iFound As Integer = 0
+        Dim idx As Integer
+
+        sbSearchApps = False
+        Using fldDlg As New FolderBrowserDialog
+            fldDlg.SelectedPath = My.Application.Info.DirectoryPath
+            If fldDlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then strDir = fldDlg.SelectedPath
+        End Using
+        If strDir = "" Then Exit Function
+
+        Dim sr As New System.IO.StreamReader(My.Application.Info.DirectoryPath & "\settingApps.inf", System.Text.Encoding.UTF8)
+        Do Until sr.EndOfStream Or iFound = 10
+            strLine = sr.ReadLine()
+            If strLine Like "AppSystem=*" Then
+                Call pvsbGetAppParams(Mid(strLine, InStr(strLine, "=") + 1), strName, strDb, strIcon, strKey, strColor, strVsn)
+                iCount = -1
+                If strDb <> "" And strName <> "未登録" Then
+                    If SchFile(objFSO, strDir & "\" & strDb, True, strResult, iCount, Label1) And iCount <> -1 Then
+                        iFound = iFound + 1
+                        strNm(iFound) = strName : strDbs(iFound) = strDb : strIco(iFound) = strIcon : strKy(iFound) = strKey
+                        strGrandParentFolder = objFSO.GetParentFolderName(objFSO.GetParentFolderName(strResult(iCount))) & "\"
+                    End If
+                End If
+            End If
+        Loop
+        sr.Close()
+
+        If iFound > 0 Then
+            For idx = 1 To 10
+                strAppNames(idx) = strNm(idx) : strAppDbs(idx) = strDbs(idx)
+                strAppIconFile(idx) = strIco(idx) : strAppStKey(idx) = strKy(idx)
+            Next
+            sbSearchApps = True
+        End If
+    End Function
 #End Region
 
 End Class

@@ -536,7 +536,7 @@ Partial Class Form1
 
         strPath = SearchAccess(strAccName)
         If strPath <> "" Then
-            If pbfncGetAccessVersion(strPath) < "14" Then
+            If Val(pbfncGetAccessVersion(strPath)) < 14 Then
                 MsgBox("Accessのﾊﾞｰｼﾞｮﾝは14.xx(Access2010)以上でなければなりません。", _
                        MsgBoxStyle.Critical, _
                        "ﾊﾞｰｼﾞｮﾝｴﾗｰ")

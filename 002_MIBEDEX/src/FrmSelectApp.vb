@@ -627,7 +627,7 @@ vbsbLauncherProcExit:
         Else
             '(Do nothing)
         End If
-        strTargetFolder = Directory.GetParent(strTargetFolder).ToString
+        strTargetFolder = Directory.GetParent(strTargetFolder.Replace("\", "/")).ToString
         '-----------------------------------------------------------------------------
         'メインモジュールのコピー
         '-----------------------------------------------------------------------------
@@ -910,10 +910,11 @@ vbsbSetProComputeValue_Error:
         Dim strMyAccessFolder As String
         Dim intPos As Integer, intPos2 As Integer
         If AccessPath <> "" Then
-            strMyAccessFolder = AccessPath
-            intPos = AccessPath.IndexOf("\MSACCESS.EXE")
+            ' A path picked on a system that separates folders with "/" is read the same way.
+            strMyAccessFolder = AccessPath.Replace("/", "\")
+            intPos = strMyAccessFolder.IndexOf("\MSACCESS.EXE")
             If intPos > 0 Then
-                strMyAccessFolder = Mid$(AccessPath, 1, intPos)
+                strMyAccessFolder = Mid$(strMyAccessFolder, 1, intPos)
                 intPos2 = strMyAccessFolder.LastIndexOf("\")
                 If intPos2 > 0 Then
                     strMyAccessVersion = Mid$(strMyAccessFolder, intPos2 + 1)

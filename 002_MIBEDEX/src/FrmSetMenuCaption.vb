@@ -9,6 +9,9 @@ Friend Class FrmSetMenuCaption
     Dim strSettinginiBufferB(10) As String ' 2003/01/30追加
     Dim strAppMei(9) As String
     Dim svColor As Color
+    ' The ID as the dialog opened: the OK button's DialogResult may close the dialog, and reset
+    ' pbintMenuID, before OKButton_Click runs.
+    Dim iMenuID As Integer
 
     Private Sub CancelButton_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CancelButton_Renamed.Click
         Me.Close()
@@ -28,6 +31,7 @@ Friend Class FrmSetMenuCaption
     Private Sub FrmSetMenuCaption_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' Menu IDs run from 1 to 10; any other value leaves the fields empty and shows the error
         ' label.
+        iMenuID = pbintMenuID
         If pbintMenuID >= 1 And pbintMenuID <= 10 Then
 
             DispName.Text = strAppNames(pbintMenuID)
@@ -53,8 +57,8 @@ Friend Class FrmSetMenuCaption
         If DispName.Text <> "" Then
             xc = MsgBox("この表示名を保存しますか？", MsgBoxStyle.YesNo, "確認")
             If xc = MsgBoxResult.Yes Then
-                strAppNames(pbintMenuID) = DispName.Text
-                strAppColor(pbintMenuID) = pbfncColor2String(DispName.BackColor)
+                strAppNames(iMenuID) = DispName.Text
+                strAppColor(iMenuID) = pbfncColor2String(DispName.BackColor)
                 'SETTING.INIの更新
                 pvsbUpdateSettingini()
 

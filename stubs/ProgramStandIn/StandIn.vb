@@ -18,7 +18,7 @@ Module StandIn
         frm.Controls.Add(New Label With {.Dock = DockStyle.Fill, .Text = String.Join(vbCrLf, asArgs)})
         If sFile <> "" Then
             frm.Text = Mid(sFile, sFile.LastIndexOfAny({"\"c, "/"c}) + 2)
-            sLock = Left(sFile, Len(sFile) - 5) & "laccdb"
+            sLock = IO.Path.ChangeExtension(sFile, ".laccdb")
             oLock = New IO.FileStream(sLock, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite Or IO.FileShare.Delete)
         End If
 

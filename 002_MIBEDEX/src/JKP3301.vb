@@ -239,13 +239,14 @@ Module JKP3301
         If msgrs = MsgBoxResult.Yes Then
             If System.IO.File.Exists(strLCDlPath) Then
                 Try
+                    ' The paths are quoted, so that their spaces and backslashes reach MIBEDEXLCU as they are.
                     Dim str As String =
-                System.Reflection.Assembly.GetExecutingAssembly().Location
+                """" & System.Reflection.Assembly.GetExecutingAssembly().Location & """"
 
                     str = str & " " & sQproductver
-                    str = str & " " & strLauncherPath
+                    str = str & " """ & strLauncherPath & """"
                     str = str & " " & sLNCproductver
-                    str = str & " " & pvLCuDlPath
+                    str = str & " """ & pvLCuDlPath & """"
                     System.Diagnostics.Process.Start(strLCDlPath, str)
                     Application.Exit()
                 Catch ex As Exception

@@ -1,0 +1,108 @@
+' The update jobs (JOBS M15 to M18), against the download centre stand-in and its media. The jobs
+' that end the menu run in a process of their own.
+Public Class UpdateTests
+    Private Shared ReadOnly sCentre As String = Path.Combine(Repo, "stubs", "obj", "download-centre")
+
+    Public Sub New()
+        Ui.Run(Sub() Install())
+        File.WriteAllText(InHome("System", "JKR3300_CTL.accdb"), "local settings")
+    End Sub
+
+    Private Shared Function Part(sPart As String) As String
+        Dim sOut As String = Child.Run("UpdateTests." & sPart)
+        Assert.EndsWith("PART PASSED", sOut.Trim())
+        Return sOut
+    End Function
+
+    ' FrmSelectApp as the update opens it: the registered app to update is checked, the one that
+    ' can be added is not, the postcode dictionary tells its date; OK, then Yes to go on.
+    Private Shared Function SelectAndUpdate() As Action(Of Form)
+        Return Sub(f)
+                   Dim oSelect As FrmSelectApp = f
+                   Assert.Equal("寺院管理 （ﾊﾞｰｼﾞｮﾝｱｯﾌﾟします）", oSelect._Check0.Text)
+                   Assert.True(oSelect._Check0.Checked)
+                   Assert.False(oSelect._Check1.Enabled)
+                   Assert.Equal("会費管理 （追加できます）", oSelect._Check4.Text)
+                   Assert.False(oSelect._Check4.Checked)
+                   Assert.Equal("郵便番号辞書 (更新日：令和6年04月01日)", oSelect.CheckZip.Text)
+                   Assert.True(oSelect.QSelctX64.Checked)
+                   oSelect.OKButton.PerformClick()
+               End Sub
+    End Function
+
+    Private Shared Sub AssertUpdated()
+        Assert.Equal("JKR application 3301 (x64)", File.ReadAllText(InHome("System", "x64", "JKR3300.accde")).Trim())
+        Assert.Equal("JKR data 3301", File.ReadAllText(InHome("System", "JKR3300.dat")).Trim())
+        Assert.Equal("local settings", File.ReadAllText(InHome("System", "JKR3300_CTL.accdb")))
+        Assert.False(File.Exists(InHome("System", "MIBEDEXZip.accdb")))
+        Assert.True(File.Exists(InHome("Master", "Master.dat")))
+        Assert.Equal("寺院管理,JKR3300.accde,JKR3300.ico,R,242_236_110,3301,", ReadSetting("setting.ini", "AppSystem"))
+    End Sub
+
+    <Fact>
+    Public Sub M15_AutoCheckMarksTheAppsWithANewerVersion()
+        Ui.Run(Sub()
+                   File.WriteAllText(InHome("settingsys.bps"), File.ReadAllText(InHome("settingsys.bps")).Replace("DlAutoCheck=", "DlAutoCheck=1"))
+                   Dim f = OpenMenu()
+                   Try
+                       Assert.True(f.lblUp1.Visible)
+                       Assert.False(f.lblUp2.Visible)
+                       Assert.True(f.lblDLinfo.Visible)
+                       Assert.Equal("ダウンロードセンターに新しいバージョンのアプリケーションがあります。", f.lblDLinfo.Text)
+                   Finally
+                       CloseMenu(f)
+                   End Try
+               End Sub)
+    End Sub
+
+    Public Shared Sub UpdateFromMedia()
+        Dim f = OpenMenu()
+        Using oAnswers As New Answers(Answers.Reply(DialogResult.Yes), Answers.PickFolder(Path.Combine(sCentre, "media")), Answers.Reply(DialogResult.Yes),
+                                      SelectAndUpdate(), Answers.Reply(DialogResult.Yes), Answers.Reply(DialogResult.OK))
+            f.mnbar_QVerUp.PerformClick()
+            Assert.True(Answers.Pump(Function() oAnswers.Said.Count = 6), String.Join(vbLf, oAnswers.Said))
+            Assert.StartsWith("終了|バージョンアップが終了しました。", oAnswers.Said.Last())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub M16_LocalMediaUpdatesTheChosenApps()
+        Part("UpdateFromMedia")
+        AssertUpdated()
+    End Sub
+
+    ' With DlAutoCheck=1 the menu shows the blue line; clicking it starts the download.
+    Public Shared Sub UpdateFromCentre()
+        Dim f = OpenMenu()
+        Using oAnswers As New Answers(Answers.Reply(DialogResult.Yes), Answers.Reply(DialogResult.OK),
+                                      SelectAndUpdate(), Answers.Reply(DialogResult.Yes), Answers.Reply(DialogResult.OK))
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lblDLinfo, {EventArgs.Empty})
+            Assert.True(Answers.Pump(Function() oAnswers.Said.Count = 5, 60), String.Join(vbLf, oAnswers.Said))
+            Assert.Contains("◆前回のバージョンアップより新しい情報があります。", oAnswers.Said(0))
+            Assert.Equal("ダウンロード完了|ダウンロードが完了しました。" & vbCr & "次の画面でバージョンアップするアプリケーションを選択して下さい。", oAnswers.Said(1))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub M17_DownloadCentreUpdatesAndRecordsTheDownload()
+        File.WriteAllText(InHome("settingsys.bps"), File.ReadAllText(InHome("settingsys.bps")).Replace("DlAutoCheck=", "DlAutoCheck=1"))
+        Part("UpdateFromCentre")
+        AssertUpdated()
+        Assert.Matches("^\d+$", ReadSetting("settingDL.inf", "DownloadTime"))
+        Assert.Matches("^\d{4}/\d\d/\d\d \d\d:\d\d$", ReadSetting("settingDL.inf", "DlLastMidified"))
+    End Sub
+
+    Public Shared Sub UpdateLauncher()
+        OpenMenu().mnbar_QVerUpLC.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub M18_LauncherUpdateStartsMIBEDEXLCUWithTheNewLauncher()
+        Dim oStarted = CloseWhenStarted("mono-sgen [^ ]*LC.MIBEDEXLCU.exe ")
+        Part("UpdateLauncher")
+        Dim sLine As String = oStarted()
+        Assert.Contains("MIBEDEXLCU.exe " & InHome("MIBEDEX.exe") & " ", sLine)
+        Assert.EndsWith(Home & "\LC\Launcher\MIBEDEX.exe 3.3.1.0 " & Home & "\LC", sLine)
+        Assert.Equal("3.3.1.0", FileVersionInfo.GetVersionInfo(InHome("LC", "Launcher", "MIBEDEX.exe")).FileVersion)
+    End Sub
+End Class

@@ -10,13 +10,15 @@ OUT="$HERE/../obj/download-centre"
 NAME=downloads.example
 [ -e "$OUT/www/MIBEDEX/DL/MIBEDEX_Update.zip" ] || "$HERE/build.sh"
 grep -q " $NAME\$" /etc/hosts || echo "127.0.0.1 $NAME" >> /etc/hosts
-if [ ! -e /usr/local/share/ca-certificates/$NAME.crt ]; then
+KEY=/etc/ssl/private/$NAME.key
+if [ ! -e /usr/local/share/ca-certificates/$NAME.crt ] || [ ! -e $KEY ]; then
+  mkdir -p /etc/ssl/private
   openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=$NAME" -addext "subjectAltName=DNS:$NAME" \
-    -keyout "$OUT/$NAME.key" -out /usr/local/share/ca-certificates/$NAME.crt 2>/dev/null
+    -keyout $KEY -out /usr/local/share/ca-certificates/$NAME.crt 2>/dev/null
   update-ca-certificates >/dev/null 2>&1
 fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/443) 2>/dev/null; then
-  nohup python3 - "$OUT/www" "/usr/local/share/ca-certificates/$NAME.crt" "$OUT/$NAME.key" >"$OUT/server.log" 2>&1 <<'PY' &
+  nohup python3 - "$OUT/www" "/usr/local/share/ca-certificates/$NAME.crt" $KEY >"$OUT/server.log" 2>&1 <<'PY' &
 import functools, http.server, ssl, sys
 root, cert, key = sys.argv[1:4]
 server = http.server.ThreadingHTTPServer(("127.0.0.1", 443), functools.partial(http.server.SimpleHTTPRequestHandler, directory=root))

@@ -15,7 +15,7 @@ if [ ! -e /usr/local/share/ca-certificates/$NAME.crt ] || [ ! -e $KEY ]; then
   mkdir -p /etc/ssl/private
   openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj "/CN=$NAME" -addext "subjectAltName=DNS:$NAME" \
     -keyout $KEY -out /usr/local/share/ca-certificates/$NAME.crt 2>/dev/null
-  update-ca-certificates >/dev/null 2>&1
+  update-ca-certificates --fresh >/dev/null 2>&1
 fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/443) 2>/dev/null; then
   nohup python3 - "$OUT/www" "/usr/local/share/ca-certificates/$NAME.crt" $KEY >"$OUT/server.log" 2>&1 <<'PY' &

@@ -360,6 +360,19 @@ Public Class MenuTests
                End Sub)
     End Sub
 
+    Public Shared Sub QuitFromTheFileMenu()
+        Dim f = OpenMenu()
+        Console.WriteLine("menu shown")
+        f.mnbar_Quit.PerformClick()
+        Console.WriteLine("menu still running")
+    End Sub
+
+    <Fact>
+    Public Sub M22_FileQuitEndsTheProgram()
+        Ui.Run(Sub() Install())
+        Assert.Equal("menu shown", Child.Run("MenuTests.QuitFromTheFileMenu").Trim())
+    End Sub
+
     <Fact>
     Public Sub M22_TheEndButtonClosesTheMenu()
         Ui.Run(Sub()

@@ -20,9 +20,10 @@ Partial Friend Class Form1
         InitializeComponent()
     End Sub
 
-    Private Sub Form1_Activated(eventSender As Object, eventArgs As EventArgs) Handles Me.Activated
+    Private Sub Form1_Activated(eventSender As Object, eventArgs As EventArgs) Handles Me.Activated, Me.VisibleChanged
         ' The parameters and buttons are reloaded only when blnReActivate is set. Clearing it
-        ' afterwards keeps ordinary focus changes from reloading.
+        ' afterwards keeps ordinary focus changes from reloading. Hiding and showing the menu
+        ' reloads it too, where that raises no activation.
         If blnReActivate Then
             pvsbGetParams_DispBtns()
 

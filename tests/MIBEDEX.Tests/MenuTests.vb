@@ -241,7 +241,6 @@ Public Class MenuTests
                               End Sub, Answers.Reply(DialogResult.Yes))
                 oMenu.mnbar_QChangeOdr.PerformClick()
             End Using
-            Activated(oMenu)
             Assert.Equal("寺院会計", oMenu.QrunApp1.Text)
             Assert.StartsWith("AppSystem=寺院会計", File.ReadAllLines(InHome("setting.ini"))(0))
             Assert.StartsWith("AppSystem=寺院管理", File.ReadAllLines(InHome("setting.ini"))(1))
@@ -311,7 +310,6 @@ Public Class MenuTests
                                        End Sub, Answers.Reply(DialogResult.Yes))
                 oMenu.cmdPopSetCaption.PerformClick()
             End Using
-            Activated(oMenu)
             Assert.Equal("AppSystem=会計,JKK3300.accde,JKK3300.ico,K,1_2_3,3300,", File.ReadAllLines(InHome("setting.ini"))(1))
             Assert.Equal("会計", oMenu.QrunApp2.Text)
                End Sub)

@@ -72,11 +72,6 @@ Friend Module Sandbox
         Return f
     End Function
 
-    ' The menu comes back to the front, as a window manager activates it (Xvfb runs none).
-    Public Sub Activated(f As Form)
-        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
-    End Sub
-
     Public Sub CloseMenu(f As Form)
         f.Close()
         f.Dispose()

@@ -22,6 +22,7 @@ Public Class MenuTests
     Public Sub M1_FirstStartSearchesAndShowsTheButtons()
         Ui.Run(Sub()
             Install(bRegistered:=False)
+            Array.Clear(strAppVersion, 0, strAppVersion.Length)
             Using oAnswers As New Answers(Answers.Reply(DialogResult.OK))
                 oMenu = OpenMenu()
                 Assert.Equal("ｼｽﾃﾑ検索未確定|MSACCESSが見つかりません" & vbCr & "手動検索を行って下さい。", oAnswers.Said.Single())

@@ -47,8 +47,8 @@ Namespace ADODB
     End Class
 
     Public Class Recordset
+        ' The rows that came back; the stand-in stays on the first, as no caller moves on.
         Friend ReadOnly Rows As New List(Of Dictionary(Of String, Object))
-        Private iPos As Integer = 0
 
         Public ReadOnly Property BOF As Boolean
             Get
@@ -58,13 +58,13 @@ Namespace ADODB
 
         Public ReadOnly Property EOF As Boolean
             Get
-                Return iPos >= Rows.Count
+                Return Rows.Count = 0
             End Get
         End Property
 
         Public ReadOnly Property Fields(sName As String) As Field
             Get
-                Return New Field With {.Value = Rows(iPos)(sName)}
+                Return New Field With {.Value = Rows(0)(sName)}
             End Get
         End Property
 

@@ -288,6 +288,10 @@ Partial Friend Class Form1
             For idx = 1 To 10
                 strAppNames(idx) = strNm(idx) : strAppDbs(idx) = strDbs(idx)
                 strAppIconFile(idx) = strIco(idx) : strAppStKey(idx) = strKy(idx)
+                If strDbs(idx) <> "" Then
+                    pbbtnColor(idx) = pbsgGetDefaultColor(strDbs(idx))
+                    strAppColor(idx) = pbfncColor2String(pbbtnColor(idx))
+                End If
             Next
             sbSearchApps = True
         End If

@@ -138,19 +138,23 @@ Public Class MenuTests
     <Fact>
     Public Sub M6_AppSearchShowsTheFoundAppsAndNoRestoresTheEarlierSet()
         Ui.Run(Sub()
-            Start(sApps:="JKR")
-            File.WriteAllText(InHome("System", "x64", "JKZ3300.accde"), "JKZ")
+            Start(sApps:="JKR,JKK")
+            File.Delete(InHome("System", "x86", "JKK3300.accde"))
+            File.Move(InHome("System", "x64", "JKK3300.accde"), InHome("System", "x64", "JKZ3300.accde"))
             Using New Answers(Answers.PickFolder(InHome("System")), Answers.Reply(DialogResult.No))
                 oMenu.mnbar_SearchAPP.PerformClick()
             End Using
-            Assert.Equal("未登録", oMenu.QrunApp2.Text)
+            Assert.Equal("寺院会計", oMenu.QrunApp2.Text)
             Using New Answers(Answers.PickFolder(InHome("System")), Answers.Reply(DialogResult.Yes))
                 oMenu.mnbar_SearchAPP.PerformClick()
             End Using
             Assert.Equal("財産管理", oMenu.QrunApp2.Text)
             Assert.True(oMenu.QrunApp2.Enabled)
             Assert.Equal(InHome("System") & "\", ReadSetting("settingsys.bps", "AppPath"))
-            Assert.StartsWith("AppSystem=財産管理,JKZ3300.accde", File.ReadAllLines(InHome("setting.ini"))(1))
+            Assert.StartsWith("AppSystem=財産管理,JKZ3300.accde,JKZ3300.ico,Z,255_188_55,", File.ReadAllLines(InHome("setting.ini"))(1))
+            oMenu.QrunApp2.Focus()
+            Application.DoEvents()
+            Assert.Equal(Drawing.Color.FromArgb(255, 188, 55).ToArgb(), oMenu.QrunApp2.BackColor.ToArgb())
                End Sub)
     End Sub
 

@@ -70,7 +70,7 @@ Public Class FrmSelectApp
         '------------------------------------------------------------------------------------------
         For j = 0 To 9
             '←追加 ChangeEvent時に発生させるため
-            AddHandler QSelectApp(j).CheckStateChanged, AddressOf QSelectApp_CheckStateChanged
+            AddHandler QSelectApp(j).CheckedChanged, AddressOf QSelectApp_CheckStateChanged
             '←追加 Enterキー押下時
             AddHandler QSerialNumber(j).KeyDown, AddressOf QSerialNumber_KeyDown
         Next

@@ -27,7 +27,7 @@ echo "master data 3301" > "$U/Master/Master.dat"
 python3 -c "import sqlite3,sys; c=sqlite3.connect(sys.argv[1]); c.execute('CREATE TABLE Zip00_CTL (ZipDate TEXT)'); c.execute(\"INSERT INTO Zip00_CTL VALUES ('2024-04-01')\"); c.commit()" "$U/SystemFile/COM/MIBEDEXZip.accdb"
 echo "common 3301" > "$U/SystemFile/COM/Common.dat"
 for bits in x86 x64; do echo "common $bits 3301" > "$U/SystemFile/COM/$bits/Common.dll"; done
-for code in JKR JKG; do
+for code in JKR JKK JKB JKZ JKG; do
   mkdir -p "$U/SystemFile/$code/x86" "$U/SystemFile/$code/x64"
   echo "$code settings 3301" > "$U/SystemFile/$code/${code}3300_CTL.accdb"
   echo "$code data 3301" > "$U/SystemFile/$code/${code}3300.dat"

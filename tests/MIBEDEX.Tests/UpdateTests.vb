@@ -14,18 +14,21 @@ Public Class UpdateTests
         Return sOut
     End Function
 
-    ' FrmSelectApp as the update opens it: the registered app to update is checked, the one that
-    ' can be added is not, the postcode dictionary tells its date; OK, then Yes to go on.
+    ' FrmSelectApp as the update opens it: the registered apps to update are checked, the one that
+    ' can be added is not, the postcode dictionary tells its date and is checked for 寺院管理;
+    ' 寺院会計 is left as it is; OK, then Yes to go on.
     Private Shared Function SelectAndUpdate() As Action(Of Form)
         Return Sub(f)
                    Dim oSelect As FrmSelectApp = f
                    Assert.Equal("寺院管理 （ﾊﾞｰｼﾞｮﾝｱｯﾌﾟします）", oSelect._Check0.Text)
                    Assert.True(oSelect._Check0.Checked)
-                   Assert.False(oSelect._Check1.Enabled)
                    Assert.Equal("会費管理 （追加できます）", oSelect._Check4.Text)
                    Assert.False(oSelect._Check4.Checked)
                    Assert.Equal("郵便番号辞書 (更新日：令和6年04月01日)", oSelect.CheckZip.Text)
+                   Assert.True(oSelect.CheckZip.Checked)
                    Assert.True(oSelect.QSelctX64.Checked)
+                   oSelect._Check1.Checked = False
+                   Assert.Equal("寺院会計 （現状のまま）", oSelect._Check1.Text)
                    oSelect.OKButton.PerformClick()
                End Sub
     End Function
@@ -34,9 +37,12 @@ Public Class UpdateTests
         Assert.Equal("JKR application 3301 (x64)", File.ReadAllText(InHome("System", "x64", "JKR3300.accde")).Trim())
         Assert.Equal("JKR data 3301", File.ReadAllText(InHome("System", "JKR3300.dat")).Trim())
         Assert.Equal("local settings", File.ReadAllText(InHome("System", "JKR3300_CTL.accdb")))
-        Assert.False(File.Exists(InHome("System", "MIBEDEXZip.accdb")))
+        Assert.Equal("JKK 3300", File.ReadAllText(InHome("System", "x64", "JKK3300.accde")))
+        Assert.True(File.Exists(InHome("System", "MIBEDEXZip.accdb")))
         Assert.True(File.Exists(InHome("Master", "Master.dat")))
-        Assert.Equal("寺院管理,JKR3300.accde,JKR3300.ico,R,242_236_110,3301,", ReadSetting("setting.ini", "AppSystem"))
+        Assert.Equal({"AppSystem=寺院管理,JKR3300.accde,JKR3300.ico,R,242_236_110,3301,", "AppSystem=寺院会計,JKK3300.accde,JKK3300.ico,K,197_242_54,3300,",
+                      "AppSystem=墓地管理,JKB3300.accde,JKB3300.ico,B,139_227_255,3301,", "AppSystem=財産管理,JKZ3300.accde,JKZ3300.ico,Z,255_188_55,3301,",
+                      "AppSystem=未登録,未登録,未登録,未登録,,,"}, File.ReadAllLines(InHome("setting.ini")).Take(5))
     End Sub
 
     <Fact>
@@ -45,8 +51,7 @@ Public Class UpdateTests
                    File.WriteAllText(InHome("settingsys.bps"), File.ReadAllText(InHome("settingsys.bps")).Replace("DlAutoCheck=", "DlAutoCheck=1"))
                    Dim f = OpenMenu()
                    Try
-                       Assert.True(f.lblUp1.Visible)
-                       Assert.False(f.lblUp2.Visible)
+                       Assert.Equal({True, True, True, True, False}, {f.lblUp1, f.lblUp2, f.lblUp3, f.lblUp4, f.lblUp5}.Select(Function(l) l.Visible))
                        Assert.True(f.lblDLinfo.Visible)
                        Assert.Equal("ダウンロードセンターに新しいバージョンのアプリケーションがあります。", f.lblDLinfo.Text)
                    Finally

@@ -556,8 +556,8 @@ Partial Class Form1
     End Sub
 
     ''' <summary>
-    ''' Snapshots names, databases, icons and start keys for slots 0 to 10, and paths for slots 1 to
-    ''' 10. The search overwrites these, and answering No restores them.
+    ''' Snapshots names, databases, icons, start keys and colours for slots 0 to 10, and paths for
+    ''' slots 1 to 10. The search overwrites these, and answering No restores them.
     ''' </summary>
     Private Sub mnbar_SearchAPP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbar_SearchAPP.Click
         Dim rtn As Object
@@ -567,12 +567,16 @@ Partial Class Form1
         Dim strSaveAppDbs(10) As String
         Dim strSaveAppIconFile(10) As String
         Dim strSaveStKey(10) As String
+        Dim strSaveAppColor(10) As String
+        Dim rgbSaveBtnColor(10) As Color
 
         For i = 0 To 10
             strSaveAppNames(i) = strAppNames(i)
             strSaveAppDbs(i) = strAppDbs(i)
             strSaveAppIconFile(i) = strAppIconFile(i)
             strSaveStKey(i) = strAppStKey(i)
+            strSaveAppColor(i) = strAppColor(i)
+            rgbSaveBtnColor(i) = pbbtnColor(i)
         Next i
 
         For i = 1 To 10
@@ -596,6 +600,8 @@ Partial Class Form1
                     strAppDbs(i) = strSaveAppDbs(i)
                     strAppIconFile(i) = strSaveAppIconFile(i)
                     strAppStKey(i) = strSaveStKey(i)
+                    strAppColor(i) = strSaveAppColor(i)
+                    pbbtnColor(i) = rgbSaveBtnColor(i)
                 Next i
             End If
             ' This runs after both saving and restoring, so the buttons and names match the set

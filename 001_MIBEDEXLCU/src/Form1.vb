@@ -142,7 +142,7 @@ Public Class Form1
                 pvfncGetProductName(QSourceLauncher.Text) = sProductName Then
                 If QTargetLauncher.Text <> QSourceLauncher.Text Then
                     If QTargetLauncherVsn.Text <> "" And QSourceLauncherVsn.Text <> "" Then
-                        If QTargetLauncherVsn.Text >= QSourceLauncherVsn.Text Then
+                        If New System.Version(QTargetLauncherVsn.Text) >= New System.Version(QSourceLauncherVsn.Text) Then
                             LabelSelectError.Text = "新しいランチャはバージョンアップするランチャより古いか 同じです。"
                             LabelSelectError.Visible = True
                         End If
@@ -265,7 +265,7 @@ Public Class Form1
         iRslt = 0
 
         If QTargetLauncherVsn.Text <> "" And QSourceLauncherVsn.Text <> "" Then
-            If QTargetLauncherVsn.Text >= QSourceLauncherVsn.Text Then
+            If New System.Version(QTargetLauncherVsn.Text) >= New System.Version(QSourceLauncherVsn.Text) Then
                 bOK = False
             End If
         End If
@@ -284,7 +284,7 @@ Public Class Form1
         If iRslt = MsgBoxResult.Yes Then
             If bOK = False Then
                 ' A second confirmation, again defaulting to No, is required before a downgrade.
-                iRslt = MsgBox(sMsg & Chr(13) & "本当によろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "再確認")
+                iRslt = MsgBox(sMsg & Chr(13) & "本当によろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "再確認")
             End If
 
             If iRslt = MsgBoxResult.Yes Then

@@ -48,7 +48,7 @@ Partial Friend Class Form1
             GoTo AtE
         End If
 
-        If MsgBox("本当に除去してよろしいですか？", vbCritical + vbYesNo + vbQuestion, "再確認") <> vbYes Then
+        If MsgBox("本当に除去してよろしいですか？", vbCritical + vbYesNo, "再確認") <> vbYes Then
             GoTo AtE
         End If
 
@@ -327,7 +327,7 @@ AtEr:
         Dim cnt As Short
         Dim cnt2 As Integer
 
-        For cnt = 0 To 9
+        For cnt = 0 To 10
             strAppNames(cnt) = ""
             strAppDbs(cnt) = ""
             strAppIconFile(cnt) = ""
@@ -352,9 +352,10 @@ AtEr:
         Dim strAppDayWeekCalendar As String = ""
         Dim iType As Short = 0
 
+        Dim sr As StreamReader = Nothing
         Try
 
-            Dim sr As StreamReader = New StreamReader(strPathName, enc)
+            sr = New StreamReader(strPathName, enc)
 
             cnt = 0
 
@@ -396,6 +397,7 @@ AtEr:
         Catch e As Exception
             ' Any read or parse exception ends up here, not only a missing file. Slots that were
             ' not filled keep their cleared values.
+            If sr IsNot Nothing Then sr.Close()
             MsgBox("Get settingApps.inf Not Found", MsgBoxStyle.Critical, "ｼｽﾃﾑｴﾗｰ")
         End Try
 
@@ -446,10 +448,10 @@ AtEr:
             End If
         Next
 
-        ' Removes "x86" or "x64" anywhere in the path. For example, "...\System\x64" becomes
-        ' "...\System\". The trailing backslash that is left is what RunApp relies on when it
-        ' appends the icon file name.
-        strAppPath(0) = Replace(Replace(strPath, "x86", "", 1, -1), "x64", "", 1, -1)
+        ' Removes the "x86" or "x64" folder at the end of the path. For example, "...\System\x64"
+        ' becomes "...\System\". The trailing backslash that is left is what RunApp relies on when
+        ' it appends the icon file name.
+        strAppPath(0) = Mid(strPath, 1, Len(strPath) - 3)
 
         ' ユーザID/権限パス等の保存
         Dim strInDB As String = ""

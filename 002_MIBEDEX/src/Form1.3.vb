@@ -185,8 +185,9 @@ errHandle:
 
         Dim enc As System.Text.Encoding = System.Text.Encoding.UTF8
         Dim wkPath As String = My.Application.Info.DirectoryPath & "\settingApps.inf"
+        Dim sr As System.IO.StreamReader = Nothing
         Try
-            Dim sr As New System.IO.StreamReader(wkPath, enc)
+            sr = New System.IO.StreamReader(wkPath, enc)
             Do Until sr.EndOfStream
 
                 sStrBuf = sr.ReadLine()
@@ -209,6 +210,7 @@ errHandle:
             Loop
             sr.Close() : sr = Nothing
         Catch ex As Exception
+            If sr IsNot Nothing Then sr.Close()
         End Try
 
 
@@ -404,15 +406,16 @@ errHandle:
             saryDebug(i) = ""
         Next
 
+        Dim sr As System.IO.StreamReader = Nothing
         Try
             iCnt = 0
             idx = 0
             Dim blnIdxBreak As Boolean = False
-            Dim sr As New System.IO.StreamReader(wkPath, enc)
+            sr = New System.IO.StreamReader(wkPath, enc)
             Do Until sr.EndOfStream
 
                 sStrBuf = sr.ReadLine()
-                saryDebug(idx) = sStrBuf : idx += 1
+                If idx <= 20 Then saryDebug(idx) = sStrBuf : idx += 1
 
                 ' InStr returns 0 when a line has no "=", so such lines are skipped. Only the
                 ' first "=" splits the line, so a value may contain "=".
@@ -481,6 +484,7 @@ errHandle:
             sr.Close() : sr = Nothing
 
         Catch ex As Exception
+            If sr IsNot Nothing Then sr.Close()
             MsgBox("Setting.ini Not Found", MsgBoxStyle.Critical, "ｼｽﾃﾑｴﾗｰ")
 
         End Try

@@ -42,7 +42,7 @@ Partial Class Form1
             ' DefaultButton2 makes "No" the preselected answer.
             rtnSelect = MsgBox("バージョンアップ用メデイアが見つかりません。" & vbCr & _
                                 "ここでメディアを参照選択しますか？", _
-                                MsgBoxStyle.Critical + MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, _
+                                MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, _
                                 "メディアを参照選択")
             If rtnSelect = MsgBoxResult.Yes Then
                 Dim rtn As DialogResult
@@ -185,6 +185,7 @@ Partial Class Form1
 
     Private Sub mnbar_Quit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnbar_Quit.Click
         ' ### プログラム終了
+        Call pvsbRemoveShortCuts()
         End
     End Sub
 
@@ -224,6 +225,7 @@ Partial Class Form1
         If frmCh.DialogResult = System.Windows.Forms.DialogResult.OK Then
             QClose.Focus()
         End If
+        frmCh.Dispose()
         frmCh = Nothing
     End Sub
 
@@ -446,7 +448,7 @@ Partial Class Form1
                     vbCr _
                     & _
                     "登録ｱﾌﾟﾘｹｰｼｮﾝ："
-        ' Slot 0 holds the system folder. Only slots 1 to 9 that have a path are listed, by name.
+        ' Slot 0 holds the system folder. Only slots 1 to 10 that have a path are listed, by name.
         If strAppPath(0) <> "" Then
             strMessage = strMessage _
                         & _
@@ -457,7 +459,7 @@ Partial Class Form1
                         strAppPath(0)
             Dim strAppList As String = ""
             Dim i As Int16
-            For i = 1 To 9
+            For i = 1 To 10
                 If strAppPath(i) <> "" Then
                     strAppList = strAppList _
                                 & _
@@ -587,9 +589,9 @@ Partial Class Form1
         If sbSearchApps(strGrandParentFolder) Then
             rtn = MsgBox("検索の結果を保存しますか？", MsgBoxStyle.YesNo, "保存確認")
             If rtn = MsgBoxResult.Yes Then
-                ' Removes "x86" and "x64" wherever they occur in the folder path. For example,
+                ' Removes an "x86" or "x64" folder from the folder path. For example,
                 ' "C:\Apps\x86\" becomes "C:\Apps\".
-                strAppPath(0) = Replace(Replace(strGrandParentFolder, "x86", ""), "x64", "")
+                strAppPath(0) = Replace(Replace(strGrandParentFolder, "\x86\", "\"), "\x64\", "\")
                 sbSaveAppParams()
             Else
                 For i = 1 To 10

@@ -43,7 +43,6 @@ Partial Class Form1
         End If
 
         uMode = MsgBoxStyle.Critical Or
-                MsgBoxStyle.Question Or
                 MsgBoxStyle.DefaultButton2
         If pbDlLastMidified > sUpVsn Then
             strMsg = "◆前回のバージョンアップより新しい情報があります。" & vbCr
@@ -127,6 +126,7 @@ Exit_Routin:
                 End If
 
             Catch ex As Exception     'bfrCheck--2016/12
+                MsgBox(ex.Message)
                 bRunupUpdate = False
             End Try
             pbDlTime = iDlTime
@@ -149,6 +149,7 @@ Exit_Routin:
             Dim frm As Form
             frm = New FrmSelectApp(Me)
             Call frm.ShowDialog()
+            frm.Dispose()
             frm = Nothing
         End If
 
@@ -167,6 +168,7 @@ Exit_Routin:
             unzipdirectory.ExtractZip(zipFileName, targetDirectory, sExtFiles)
             iRet = -1
         Catch ex As Exception
+            MsgBox(ex.Message)
             iRet = 0
         End Try
 
@@ -195,6 +197,7 @@ Exit_Routin:
             If res.StatusCode = HttpStatusCode.OK Then
                 sLastModifiProc = res.LastModified.ToString("yyyy/MM/dd HH:mm")
             End If
+            res.Close()
             bRet = True
         Catch ex As Exception
             bRet = False
@@ -232,6 +235,8 @@ Exit_Routin:
             downloadClient.DownloadFileAsync(uri, pbDLedFile)
 
         Catch ex As Exception
+            ' 開始できない時は、ダウンロードの失敗と同じく表示を戻して知らせる
+            downloadClient_DownloadFileCompleted(downloadClient, New System.ComponentModel.AsyncCompletedEventArgs(ex, False, Nothing))
         End Try
     End Sub
 
@@ -324,6 +329,7 @@ Exit_Routin:
                 Call frm.ShowDialog()
 
                 If frm.DialogResult = vbOK Then QClose.Focus()
+                frm.Dispose()
                 frm = Nothing
             End If
 
@@ -417,6 +423,7 @@ Exit_Routin:
         Call frm.ShowDialog()
 
         If frm.DialogResult = vbOK Then QClose.Focus()
+        frm.Dispose()
         frm = Nothing
     End Sub
     Private Sub pvsbDispDlAutoCheckInfo()

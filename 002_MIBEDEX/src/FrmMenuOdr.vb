@@ -215,6 +215,7 @@ l_Exit:
         Exit Sub
 
 l_Error:
+        If sr IsNot Nothing Then sr.Close()
         MsgBox(Err.Number & " " & Err.Description, MsgBoxStyle.OkOnly, "未対応のエラー")
         Resume l_Exit
     End Sub

@@ -25,7 +25,7 @@ Public Class FrmSelectApp
             Dim rtn As MsgBoxResult
             rtn = MsgBox("ダウンロードセンターからのバージョンアップです。" & vbCr &
                           "ここで中止すると改めてダウンロードが必要になります。" & vbCr &
-                          "このままバージョンアップをキャンセルしますか？", CType(vbYesNo + vbQuestion + vbCritical, MsgBoxStyle), "バージョンアップ中止確認")
+                          "このままバージョンアップをキャンセルしますか？", CType(vbYesNo + vbCritical, MsgBoxStyle), "バージョンアップ中止確認")
             If rtn = MsgBoxResult.Yes Then
                 MsgBox("ダウンロードセンターからのバージョンアップはキャンセルされました。" & vbCr &
                     "次回正常にダウンロードするためにランチャを再起動します。", CType(vbExclamation, MsgBoxStyle), "バージョンアップ中止")
@@ -50,6 +50,7 @@ Public Class FrmSelectApp
         If strAccessVersion = "" Then
             MsgBox("Accessの登録が必要です", MsgBoxStyle.Exclamation, "Access未登録")
             Me.Close()
+            Exit Sub
         End If
         f1.lblProcessMsg.Text = "バージョンアップ情報を検索しています･･･"
         f1.lblProcessMsg.Visible = True
@@ -255,6 +256,7 @@ Public Class FrmSelectApp
         End If
         Exit Sub
 vbsbLauncherProcExit:
+        sr.Close()
         Me.Close()
     End Sub
     Private Sub sbSetSelectApps()
@@ -278,12 +280,13 @@ vbsbLauncherProcExit:
                                 objCurrentCheck(0).Checked = True
                                 intUpdateAppMode(intvs, 3) = 1
                                 objCurrentCheck(0).Enabled = True
-                                blnExistAlreadyReg = True
                             Else
                                 objCurrentCheck(0).Text = strUpdateAppName(intvs)
-                                intUpdateAppMode(intvs, 3) = 0
+                                ' 更新ファイルが無くても登録は setting.ini に残す
+                                intUpdateAppMode(intvs, 3) = 1
                                 objCurrentCheck(0).Enabled = False
                             End If
+                            blnExistAlreadyReg = True
                             If intvs > 0 Then objCurrentCheck(0).Top = objCurrentCheck(1).Top + svMove
                             QSerialNumber(intvs).Visible = False
                             intAppendLine = intAppendLine + 1
@@ -521,6 +524,8 @@ vbsbLauncherProcExit:
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         iCopyErrCount = 0
         pvsbExecuteUpdate(strBit)
+        ' 更新ファイルが無く中断した時（ボタンが戻る）は setting.ini を書き換えない
+        If OKButton.Enabled Then Exit Sub
         pvsbUpdateSettingini()
         ProgressBar1.Visible = False
         lblKProgressBar1.Text = "バージョンアップ進捗状況・・・終了"
@@ -668,6 +673,9 @@ vbsbLauncherProcExit:
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Exit Sub
 vbsbUpdateProcExit:
+        QCXL.Enabled = True
+        OKButton.Enabled = True
+        System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Exit Sub
     End Sub
 

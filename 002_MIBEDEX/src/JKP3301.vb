@@ -30,6 +30,7 @@ Module JKP3301
         Dim bGotData As Boolean = False
         pbExistNewVsn = False
         pbsTargetApp = ""
+        pbsTargetVsn = ""
 
 
         If bLocalMedia = False Then
@@ -84,7 +85,7 @@ Module JKP3301
                     End If
                 Next
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
         Else
             'ダウンロード失敗
@@ -200,6 +201,7 @@ Module JKP3301
                 bSuccUnzip = False
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
             bSuccUnzip = False
         End Try
         If Not (bSuccUnzip) Then
@@ -223,14 +225,14 @@ Module JKP3301
         Dim msgrs As MsgBoxResult
         msgrs = MsgBoxResult.Yes
         If Not (sQproductver = "") And Not (sLNCproductver = "") Then
-            If Not (sQproductver < sLNCproductver) Then
+            If Not (ver < New System.Version(sLNCproductver)) Then
                 msgrs = MsgBox("現在のランチャはダウンロードセンターより新しいか同じものをご利用中です。" & vbCr &
                                "このまま続けると旧ランチャに置き換わります。" & vbCr &
-                               "よろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo +
+                               "よろしいですか？", MsgBoxStyle.YesNo +
                              MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "お奨めしません")
                 If msgrs = MsgBoxResult.Yes Then
                     msgrs = MsgBox("旧ランチャに置き換わります。" & vbCr &
-                                   "本当によろしいですか？", MsgBoxStyle.Question + MsgBoxStyle.YesNo +
+                                   "本当によろしいですか？", MsgBoxStyle.YesNo +
                                  MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Critical, "再確認")
                 End If
             End If
@@ -250,6 +252,7 @@ Module JKP3301
                     System.Diagnostics.Process.Start(strLCDlPath, str)
                     Application.Exit()
                 Catch ex As Exception
+                    MsgBox(ex.Message)
                 End Try
             Else
                 MsgBox("見つかりません" & vbCr & strLCDlPath, MsgBoxStyle.Critical, "バージョンアップ実行プログラムなし")
@@ -281,6 +284,7 @@ Module JKP3301
             fz.ExtractZip(zipFileName, targetDirectory, e)
             iRet = -1
         Catch ex As Exception
+            MsgBox(ex.Message)
             iRet = 0
         End Try
     End Sub

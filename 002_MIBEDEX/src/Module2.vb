@@ -60,7 +60,7 @@ Module Module2
             If Dir(stZipDB) <> "" Then
                 '//20210202追加
                 pbAccessConnection = _
-                  "Provider=Microsoft.Jet.OLEDB.4.0;" _
+                  "Provider=Microsoft.ACE.OLEDB.12.0;" _
                 & "Data Source=" & stZipDB & ";" _
                 & "Jet OLEDB:Database Password=" & strMyPwd & ";" _
                 & ""
@@ -172,7 +172,7 @@ Module Module2
                         Do Until sr.EndOfStream
                             ReadLineTxt = sr.ReadLine
                             Idx1 = ReadLineTxt.IndexOf(FindWord1)
-                            If Idx1 > 0 Then
+                            If Idx1 >= 0 Then
                                 st = Idx1 + FindWord1.Length
                                 If st < ReadLineTxt.Length Then
                                     en = ReadLineTxt.IndexOf(" ", st)     '8テキスト中

@@ -4,7 +4,7 @@
 #   www/MIBEDEX/DL/MIBEDEX_Version.inf     the version list
 #   www/MIBEDEX/DL/MIBEDEX_Update.zip      the update package (Form1.5.vb's zip password)
 #   www/MIBEDEX/Launcher/MIBEDEXLCU.exe    the built launcher updater
-#   www/MIBEDEX/Launcher/Launcher.zip      Launcher/MIBEDEX.exe built as 3.3.1.0 (JKP3301.vb's password)
+#   www/MIBEDEX/Launcher/Launcher.zip      Launcher/MIBEDEX.exe built as 3.10.0.0 (JKP3301.vb's password)
 #   media/                                 the same update for ローカルメディアから (M16)
 set -e
 HERE="$(cd "$(dirname "$0")" && pwd)"
@@ -14,7 +14,7 @@ rm -rf "$OUT/www" "$OUT/media" "$OUT/package" "$OUT/launcher"
 mkdir -p "$OUT/www/MIBEDEX/DL" "$OUT/www/MIBEDEX/Launcher" "$OUT/media"
 
 dotnet build "$ROOT/001_MIBEDEXLCU/src/MIBEDEXLCU.vbproj" -nologo -v q -o "$OUT/lcu"
-dotnet build "$ROOT/002_MIBEDEX/src/MIBEDEX.vbproj" -nologo -v q -p:Version=3.3.1.0 -o "$OUT/newlauncher"
+dotnet build "$ROOT/002_MIBEDEX/src/MIBEDEX.vbproj" -nologo -v q -p:Version=3.10.0.0 -o "$OUT/newlauncher"
 dotnet build "$ROOT/002_MIBEDEX/src/MIBEDEX.vbproj" -nologo -v q >/dev/null   # back to the installed version
 
 # The update package, in the layout that FrmSelectApp reads.

@@ -16,7 +16,12 @@ Friend Module Child
     ' Starts this test assembly with the arguments and runs the part ("Class.Sub"); the result is
     ' what it printed. A part still running after two minutes is ended.
     Public Function Run(sPart As String, ParamArray asArgs() As String) As String
-        Dim oInfo As New ProcessStartInfo("mono", """" & GetType(Child).Assembly.Location & """ " & String.Join(" ", asArgs.Select(Function(s) """" & s & """"))) With {
+        Return RunFrom(GetType(Child).Assembly.Location, sPart, asArgs)
+    End Function
+
+    ' The same, from a copy of this test assembly elsewhere.
+    Public Function RunFrom(sAssembly As String, sPart As String, ParamArray asArgs() As String) As String
+        Dim oInfo As New ProcessStartInfo("mono", """" & sAssembly & """ " & String.Join(" ", asArgs.Select(Function(s) """" & s & """"))) With {
             .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = Home}
         oInfo.EnvironmentVariables(sPartVariable) = sPart
         Using oProc As Process = Process.Start(oInfo)

@@ -53,7 +53,7 @@ Public Class LauncherTests
     <Fact>
     Public Sub L1_ArgumentsShowBothLaunchersWithTheirFileVersions()
         Dim asShown = Updater("", sCurrent, "1.0", sNewer, " ", " ")
-        Assert.Equal({sCurrent, "3.3.0.0", sNewer, "3.3.1.0", "OK=True", "Warning="}, asShown.Take(6))
+        Assert.Equal({sCurrent, "3.3.0.0", sNewer, "3.10.0.0", "OK=True", "Warning="}, asShown.Take(6))
     End Sub
 
     <Fact>
@@ -66,7 +66,7 @@ Public Class LauncherTests
     <Fact>
     Public Sub L2_NoArgumentsReadTheTestFile()
         File.WriteAllLines(InHome("~forTest.txt"), {sCurrent, "9.9", sNewer, "9.9"})
-        Assert.Equal({sCurrent, "3.3.0.0", sNewer, "3.3.1.0", "OK=True"}, Updater("").Take(5))
+        Assert.Equal({sCurrent, "3.3.0.0", sNewer, "3.10.0.0", "OK=True"}, Updater("").Take(5))
     End Sub
 
     <Fact>
@@ -78,7 +78,7 @@ Public Class LauncherTests
 
     <Fact>
     Public Sub L4_TheNewLauncherIsChosen()
-        Assert.Equal({sCurrent, "3.3.0.0", sNewer, "3.3.1.0", "OK=True"}, Updater("New", sCurrent, " ", " ", " ").Take(5))
+        Assert.Equal({sCurrent, "3.3.0.0", sNewer, "3.10.0.0", "OK=True"}, Updater("New", sCurrent, " ", " ", " ").Take(5))
     End Sub
 
     <Fact>
@@ -86,7 +86,7 @@ Public Class LauncherTests
         Dim oStarted = CloseWhenStarted(sStarted)
         Dim asShown = Updater("OK", sCurrent, " ", sNewer, " ")
         Assert.Equal("バージョンアップ終了|ランチャのバージョンアップが終了しました。", asShown.Last())
-        Assert.Equal("3.3.1.0", FileVersionInfo.GetVersionInfo(sCurrent).FileVersion)
+        Assert.Equal("3.10.0.0", FileVersionInfo.GetVersionInfo(sCurrent).FileVersion)
         Assert.NotEqual("", oStarted())
     End Sub
 
@@ -94,7 +94,7 @@ Public Class LauncherTests
     Public Sub L5_AnOlderOrSameLauncherIsAskedTwiceAndNoDoesNothing()
         Dim asShown = Updater("Twice", sNewer, " ", sCurrent, " ")
         Assert.Equal({"バージョンアップ確認|現在のバージョンより古いランチャになります。" & vbCr & "続けますか？", "再確認|現在のバージョンより古いランチャになります。" & vbCr & "本当によろしいですか？", "バージョンアップ中止|何もしませんでした"}, asShown.Skip(6))
-        Assert.Equal("3.3.1.0", FileVersionInfo.GetVersionInfo(sNewer).FileVersion)
+        Assert.Equal("3.10.0.0", FileVersionInfo.GetVersionInfo(sNewer).FileVersion)
     End Sub
 
     <Fact>

@@ -107,6 +107,25 @@ Public Class MenuTests
                End Sub)
     End Sub
 
+    ' The first start's search in an install folder whose name holds "x86" keeps that name.
+    Public Shared Sub FirstStartUnderX86()
+        Install(bRegistered:=False)
+        Using New Answers(Answers.Reply(DialogResult.OK))
+            OpenMenu()
+        End Using
+        Assert.Equal(Home & "\System\", ReadSetting("settingsys.bps", "AppPath"))
+    End Sub
+
+    <Fact>
+    Public Sub M4_AnInstallFolderNamedX86IsKept()
+        Dim sX86 As String = Path.Combine(Path.GetDirectoryName(Home), "Program Files (x86)")
+        Directory.CreateDirectory(sX86)
+        For Each sFile In Directory.GetFiles(Home)
+            File.Copy(sFile, Path.Combine(sX86, Path.GetFileName(sFile)), True)
+        Next
+        Assert.EndsWith("PART PASSED", RunFrom(Path.Combine(sX86, "MIBEDEX.Tests.exe"), "MenuTests.FirstStartUnderX86").Trim())
+    End Sub
+
     <Fact>
     Public Sub M5_AccessSearchRegistersThePickedAccess()
         Ui.Run(Sub()

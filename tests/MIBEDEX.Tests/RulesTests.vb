@@ -31,7 +31,7 @@ Public Class RulesTests
         Assert.Equal("16", pbfncGetAccessVersion(AccessExe))
         pbsbGetAccessInfo()
         Assert.Equal({"Access2016 以上", "64", "x64"}, {stAccName, stAccBit, pbAppSubPath})
-        File.WriteAllText(InHome("Access", "msaccess.exe.manifest"), "  <assemblyIdentity processorArchitecture=""x86"" version=""16.0.0.0"" />")
+        File.WriteAllText(InHome("Access", "msaccess.exe.manifest"), "<assemblyIdentity processorArchitecture=""x86"" version=""16.0.0.0"" />")
         pbsbGetAccessInfo()
         Assert.Equal({"32", "x86"}, {stAccBit, pbAppSubPath})
         File.Delete(InHome("Access", "msaccess.exe.manifest"))

@@ -6,6 +6,11 @@ Public Class UpdateTests
     Public Sub New()
         Ui.Run(Sub() Install())
         File.WriteAllText(InHome("System", "JKR3300_CTL.accdb"), "local settings")
+        ' 護持会管理 is registered too, with no update in the package.
+        File.WriteAllText(InHome("System", "x64", "JKS3300.accde"), "JKS 3300")
+        Dim asLines As String() = File.ReadAllLines(InHome("setting.ini"))
+        asLines(4) = "AppSystem=護持会管理,JKS3300.accde,JKS3300.ico,S,1_2_3,3300,"
+        File.WriteAllLines(InHome("setting.ini"), asLines)
     End Sub
 
     Private Shared Function Part(sPart As String) As String
@@ -15,15 +20,16 @@ Public Class UpdateTests
     End Function
 
     ' FrmSelectApp as the update opens it: the registered apps to update are checked, the one that
-    ' can be added is not, the postcode dictionary tells its date and is checked for 寺院管理;
+    ' can be added is not, the one with no update stays as it is, the postcode dictionary tells its date and is checked for 寺院管理;
     ' 寺院会計 is left as it is; OK, then Yes to go on.
     Private Shared Function SelectAndUpdate() As Action(Of Form)
         Return Sub(f)
                    Dim oSelect As FrmSelectApp = f
                    Assert.Equal("寺院管理 （ﾊﾞｰｼﾞｮﾝｱｯﾌﾟします）", oSelect._Check0.Text)
                    Assert.True(oSelect._Check0.Checked)
-                   Assert.Equal("会費管理 （追加できます）", oSelect._Check4.Text)
-                   Assert.False(oSelect._Check4.Checked)
+                   Assert.Equal("護持会管理", oSelect._Check4.Text)
+                   Assert.Equal("会費管理 （追加できます）", oSelect._Check5.Text)
+                   Assert.False(oSelect._Check5.Checked)
                    Assert.Equal("郵便番号辞書 (更新日：令和6年04月01日)", oSelect.CheckZip.Text)
                    Assert.True(oSelect.CheckZip.Checked)
                    Assert.True(oSelect.QSelctX64.Checked)
@@ -42,7 +48,7 @@ Public Class UpdateTests
         Assert.True(File.Exists(InHome("Master", "Master.dat")))
         Assert.Equal({"AppSystem=寺院管理,JKR3300.accde,JKR3300.ico,R,242_236_110,3301,", "AppSystem=寺院会計,JKK3300.accde,JKK3300.ico,K,197_242_54,3300,",
                       "AppSystem=墓地管理,JKB3300.accde,JKB3300.ico,B,139_227_255,3301,", "AppSystem=財産管理,JKZ3300.accde,JKZ3300.ico,Z,255_188_55,3301,",
-                      "AppSystem=未登録,未登録,未登録,未登録,,,"}, File.ReadAllLines(InHome("setting.ini")).Take(5))
+                      "AppSystem=護持会管理,JKS3300.accde,JKS3300.ico,S,1_2_3,3300,", "AppSystem=未登録,未登録,未登録,未登録,,,"}, File.ReadAllLines(InHome("setting.ini")).Take(6))
     End Sub
 
     <Fact>
@@ -76,9 +82,36 @@ Public Class UpdateTests
         AssertUpdated()
     End Sub
 
+    ' Media that lacks a folder stops the update with its messages, and setting.ini stays.
+    Public Shared Sub UpdateFromMediaLackingAFolder()
+        Dim f = OpenMenu()
+        Dim asBefore As String() = File.ReadAllLines(InHome("setting.ini"))
+        Using oAnswers As New Answers(Answers.Reply(DialogResult.Yes), Answers.PickFolder(Path.Combine(sCentre, "media")), Answers.Reply(DialogResult.Yes),
+                                      Sub(oForm)
+                                          Dim oSelect As FrmSelectApp = oForm
+                                          Directory.Delete(InHome("DL", "Unzip", "UpdateFiles", "Master"), True)
+                                          oSelect.OKButton.PerformClick()
+                                          oSelect.QCXL.PerformClick()
+                                      End Sub, Answers.Reply(DialogResult.Yes), Answers.Reply(DialogResult.OK), Answers.Reply(DialogResult.OK))
+            f.mnbar_QVerUp.PerformClick()
+            Assert.Equal("更新ファイル数無|バージョンアップするファイルはありません。", oAnswers.Said.Last())
+        End Using
+        Assert.Equal(asBefore, File.ReadAllLines(InHome("setting.ini")))
+    End Sub
+
+    <Fact>
+    Public Sub M16_AMediaLackingAFolderUpdatesNothing()
+        Part("UpdateFromMediaLackingAFolder")
+    End Sub
+
     ' With DlAutoCheck=1 the menu shows the blue line; clicking it starts the download.
     Public Shared Sub UpdateFromCentre()
         Dim f = OpenMenu()
+        ' Two checks declined first hold no connection that the third would wait for.
+        Using New Answers(Answers.Reply(DialogResult.No), Answers.Reply(DialogResult.No))
+            f.mnbar_QVerUpDL.PerformClick()
+            f.mnbar_QVerUpDL.PerformClick()
+        End Using
         Using oAnswers As New Answers(Answers.Reply(DialogResult.Yes), Answers.Reply(DialogResult.OK),
                                       SelectAndUpdate(), Answers.Reply(DialogResult.Yes), Answers.Reply(DialogResult.OK))
             GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lblDLinfo, {EventArgs.Empty})
@@ -98,7 +131,9 @@ Public Class UpdateTests
     End Sub
 
     Public Shared Sub UpdateLauncher()
-        OpenMenu().mnbar_QVerUpLC.PerformClick()
+        Using New Answers()
+            OpenMenu().mnbar_QVerUpLC.PerformClick()
+        End Using
     End Sub
 
     <Fact>
@@ -106,8 +141,8 @@ Public Class UpdateTests
         Dim oStarted = CloseWhenStarted("mono-sgen [^ ]*LC.MIBEDEXLCU.exe ")
         Part("UpdateLauncher")
         Dim sLine As String = oStarted()
-        Assert.Contains("MIBEDEXLCU.exe " & InHome("MIBEDEX.exe") & " ", sLine)
-        Assert.EndsWith(Home & "\LC\Launcher\MIBEDEX.exe 3.3.1.0 " & Home & "\LC", sLine)
-        Assert.Equal("3.3.1.0", FileVersionInfo.GetVersionInfo(InHome("LC", "Launcher", "MIBEDEX.exe")).FileVersion)
+        Assert.Contains("MIBEDEXLCU.exe " & InHome("MIBEDEX.exe") & " 3.3.0.0 ", sLine)
+        Assert.EndsWith(Home & "\LC\Launcher\MIBEDEX.exe 3.10.0.0 " & Home & "\LC", sLine)
+        Assert.Equal("3.10.0.0", FileVersionInfo.GetVersionInfo(InHome("LC", "Launcher", "MIBEDEX.exe")).FileVersion)
     End Sub
 End Class

@@ -20,8 +20,8 @@ Public Class UpdateTests
     End Function
 
     ' FrmSelectApp as the update opens it: the registered apps to update are checked, the one that
-    ' can be added is not, the one with no update stays as it is, the postcode dictionary tells its date and is checked for 寺院管理;
-    ' 寺院会計 is left as it is; OK, then Yes to go on.
+    ' can be added is not, the one with no update stays as it is, the postcode dictionary tells its
+    ' date and is checked for 寺院管理; 寺院会計 is left as it is; OK, then Yes to go on.
     Private Shared Function SelectAndUpdate() As Action(Of Form)
         Return Sub(f)
                    Dim oSelect As FrmSelectApp = f

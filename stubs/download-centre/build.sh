@@ -2,7 +2,7 @@
 # Builds what the download centre stand-in serves, in stubs/obj/download-centre/, from the
 # project's own build and the sample data beside this script:
 #   www/MIBEDEX/DL/MIBEDEX_Version.inf     the version list
-#   www/MIBEDEX/DL/MIBEDEX_Update.zip      the update package (Form1.5.vb's zip password)
+#   www/MIBEDEX/DL/MIBEDEX_Update.zip      the update package (Form1.Download.vb's zip password)
 #   www/MIBEDEX/Launcher/MIBEDEXLCU.exe    the built launcher updater
 #   www/MIBEDEX/Launcher/Launcher.zip      Launcher/MIBEDEX.exe built as 3.10.0.0 (JKP3301.vb's password)
 #   media/                                 the same update for ローカルメディアから (M16)

@@ -693,7 +693,7 @@ Partial Class Form1
         Me.LabelTimer.AutoSize = True
         Me.LabelTimer.Location = New System.Drawing.Point(472, 338)
         Me.LabelTimer.Name = "LabelTimer"
-        Me.LabelTimer.Size = New System.Drawing.Size(34, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.LabelTimer.Size = New System.Drawing.Size(34, 12)
         Me.LabelTimer.TabIndex = 44
         Me.LabelTimer.Text = "Timer"
         Me.LabelTimer.Visible = False
@@ -706,7 +706,7 @@ Partial Class Form1
         Me.lblDLinfo.Location = New System.Drawing.Point(215, 31)
         Me.lblDLinfo.Name = "lblDLinfo"
         Me.lblDLinfo.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.lblDLinfo.Size = New System.Drawing.Size(370, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblDLinfo.Size = New System.Drawing.Size(370, 12)
         Me.lblDLinfo.TabIndex = 46
         Me.lblDLinfo.Text = "lblDLinfo"
         Me.lblDLinfo.Visible = False
@@ -717,7 +717,7 @@ Partial Class Form1
         Me.lblUp1.ForeColor = System.Drawing.Color.Red
         Me.lblUp1.Location = New System.Drawing.Point(170, 54)
         Me.lblUp1.Name = "lblUp1"
-        Me.lblUp1.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp1.Size = New System.Drawing.Size(11, 12)
         Me.lblUp1.TabIndex = 47
         Me.lblUp1.Text = "*"
         Me.lblUp1.Visible = False
@@ -728,7 +728,7 @@ Partial Class Form1
         Me.lblUp2.ForeColor = System.Drawing.Color.Red
         Me.lblUp2.Location = New System.Drawing.Point(170, 80)
         Me.lblUp2.Name = "lblUp2"
-        Me.lblUp2.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp2.Size = New System.Drawing.Size(11, 12)
         Me.lblUp2.TabIndex = 48
         Me.lblUp2.Text = "*"
         Me.lblUp2.Visible = False
@@ -739,7 +739,7 @@ Partial Class Form1
         Me.lblUp4.ForeColor = System.Drawing.Color.Red
         Me.lblUp4.Location = New System.Drawing.Point(170, 132)
         Me.lblUp4.Name = "lblUp4"
-        Me.lblUp4.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp4.Size = New System.Drawing.Size(11, 12)
         Me.lblUp4.TabIndex = 50
         Me.lblUp4.Text = "*"
         Me.lblUp4.Visible = False
@@ -750,7 +750,7 @@ Partial Class Form1
         Me.lblUp3.ForeColor = System.Drawing.Color.Red
         Me.lblUp3.Location = New System.Drawing.Point(170, 106)
         Me.lblUp3.Name = "lblUp3"
-        Me.lblUp3.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp3.Size = New System.Drawing.Size(11, 12)
         Me.lblUp3.TabIndex = 49
         Me.lblUp3.Text = "*"
         Me.lblUp3.Visible = False
@@ -761,7 +761,7 @@ Partial Class Form1
         Me.lblUp8.ForeColor = System.Drawing.Color.Red
         Me.lblUp8.Location = New System.Drawing.Point(170, 236)
         Me.lblUp8.Name = "lblUp8"
-        Me.lblUp8.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp8.Size = New System.Drawing.Size(11, 12)
         Me.lblUp8.TabIndex = 54
         Me.lblUp8.Text = "*"
         Me.lblUp8.Visible = False
@@ -772,7 +772,7 @@ Partial Class Form1
         Me.lblUp7.ForeColor = System.Drawing.Color.Red
         Me.lblUp7.Location = New System.Drawing.Point(170, 210)
         Me.lblUp7.Name = "lblUp7"
-        Me.lblUp7.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp7.Size = New System.Drawing.Size(11, 12)
         Me.lblUp7.TabIndex = 53
         Me.lblUp7.Text = "*"
         Me.lblUp7.Visible = False
@@ -783,7 +783,7 @@ Partial Class Form1
         Me.lblUp6.ForeColor = System.Drawing.Color.Red
         Me.lblUp6.Location = New System.Drawing.Point(170, 184)
         Me.lblUp6.Name = "lblUp6"
-        Me.lblUp6.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp6.Size = New System.Drawing.Size(11, 12)
         Me.lblUp6.TabIndex = 52
         Me.lblUp6.Text = "*"
         Me.lblUp6.Visible = False
@@ -794,7 +794,7 @@ Partial Class Form1
         Me.lblUp5.ForeColor = System.Drawing.Color.Red
         Me.lblUp5.Location = New System.Drawing.Point(170, 158)
         Me.lblUp5.Name = "lblUp5"
-        Me.lblUp5.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp5.Size = New System.Drawing.Size(11, 12)
         Me.lblUp5.TabIndex = 51
         Me.lblUp5.Text = "*"
         Me.lblUp5.Visible = False
@@ -805,7 +805,7 @@ Partial Class Form1
         Me.lblUp10.ForeColor = System.Drawing.Color.Red
         Me.lblUp10.Location = New System.Drawing.Point(170, 286)
         Me.lblUp10.Name = "lblUp10"
-        Me.lblUp10.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp10.Size = New System.Drawing.Size(11, 12)
         Me.lblUp10.TabIndex = 56
         Me.lblUp10.Text = "*"
         Me.lblUp10.Visible = False
@@ -816,7 +816,7 @@ Partial Class Form1
         Me.lblUp9.ForeColor = System.Drawing.Color.Red
         Me.lblUp9.Location = New System.Drawing.Point(170, 260)
         Me.lblUp9.Name = "lblUp9"
-        Me.lblUp9.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblUp9.Size = New System.Drawing.Size(11, 12)
         Me.lblUp9.TabIndex = 55
         Me.lblUp9.Text = "*"
         Me.lblUp9.Visible = False
@@ -827,7 +827,7 @@ Partial Class Form1
         Me.lblDLinfoS.ForeColor = System.Drawing.Color.Red
         Me.lblDLinfoS.Location = New System.Drawing.Point(207, 31)
         Me.lblDLinfoS.Name = "lblDLinfoS"
-        Me.lblDLinfoS.Size = New System.Drawing.Size(11, Global.MIBEDEX.Form1.WM_SETTEXT)
+        Me.lblDLinfoS.Size = New System.Drawing.Size(11, 12)
         Me.lblDLinfoS.TabIndex = 57
         Me.lblDLinfoS.Text = "*"
         Me.lblDLinfoS.Visible = False

@@ -364,7 +364,7 @@ errHandle:
                 Case 7
                     fs = 10
                 Case Else
-                    fs = WM_SETTEXT
+                    fs = 12
             End Select
 
             ' The Font is replaced only when the size changes. A new Font is always Bold.

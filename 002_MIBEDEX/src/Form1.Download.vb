@@ -246,9 +246,9 @@ Exit_Routin:
         Dim receivedBytes As Integer = CInt(e.BytesReceived)
         Dim sPercent As String = ""
 
-        sPercent = Format(Int(receivedBytes / 1000), "#,##0").ToString & "KB / " _
-                & Format(Int(totalBytes / 1000), "#,##0").ToString & "KB (" _
-                & Format(receivedBytes / totalBytes, "0.0%").ToString & ") のダウンロード "
+        sPercent = Format(Int(receivedBytes / 1000), "#,##0") & "KB / " _
+                & Format(Int(totalBytes / 1000), "#,##0") & "KB (" _
+                & Format(receivedBytes / totalBytes, "0.0%") & ") のダウンロード "
 
         Label1.Text = sPercent
         ProgressBar1.Value = e.ProgressPercentage

@@ -330,8 +330,8 @@ Partial Class Form1
         ' runs only if strRtnMsg stays empty.
         If pbWebSavePath <> "" Then
             Try
-                If Not Directory.Exists(CStr(pbWebSavePath)) Then
-                    Directory.CreateDirectory(CStr(pbWebSavePath))
+                If Not Directory.Exists(pbWebSavePath) Then
+                    Directory.CreateDirectory(pbWebSavePath)
                 End If
             Catch ex As Exception
                 strRtnMsg = strRtnMsg & IIf(strRtnMsg = "", "", "，") & "DLパス作成失敗"

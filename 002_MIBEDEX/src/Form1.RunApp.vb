@@ -138,7 +138,7 @@ AtEr:
         Dim winStyle As Integer = 2
         Dim slshPath As String = """" + strPath + """"
         Dim syspath As String = Strings.Left(strPath, InStrRev(strPath, "\", , CompareMethod.Text) - 1)
-        Dim refferTojkzsys As String = If(syspath + "\JIKRSYS.sys", "")
+        Dim refferTojkzsys As String = syspath + "\JIKRSYS.sys"
 
         ' ｼｽﾃﾑﾌｧｲﾙの転送先
         iRslt = Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
@@ -343,7 +343,7 @@ AtEr:
         Dim strPathName = My.Application.Info.DirectoryPath + "\settingApps.inf"
         Dim strWord As String
         Dim strLine As String
-        Dim iSep As Object
+        Dim iSep As Integer
         Dim strVL As String
         Dim strAppName As String, strDb_strAppIconFile As String = ""
         Dim strIconFile As String
@@ -364,7 +364,6 @@ AtEr:
                 ' InStr returns 0 when there is no "=", so such lines are skipped. For
                 ' "AppSystem=xyz", iSep is 10, the key is "AppSystem" and the value is "xyz".
                 iSep = InStr(1, strLine, "=") ' セパレータの位置取得　1:一文字目から検索　無事は０
-                If IsDBNull(iSep) Then iSep = 0
                 If iSep > 0 Then
                     strVL = Mid$(strLine, 1, iSep - 1) '左側の文字列（項目名）を取得
                     strWord = Mid$(strLine, iSep + 1) '右側の文字列（設定値）を取得

@@ -382,7 +382,7 @@ errHandle:
 
         Dim iCnt As Short
 
-        Dim sPos As Object
+        Dim sPos As Integer
 
         Dim sLeftStr As String
         Dim sRightStr As String
@@ -420,10 +420,6 @@ errHandle:
                 ' InStr returns 0 when a line has no "=", so such lines are skipped. Only the
                 ' first "=" splits the line, so a value may contain "=".
                 sPos = InStr(1, sStrBuf, "=")
-                If IsDBNull(sPos) = True Then
-                    sPos = 0
-                End If
-
                 If sPos > 0 Then
 
                     sLeftStr = Mid(sStrBuf, 1, sPos - 1)

@@ -62,8 +62,8 @@ Public Class FrmMenuOdr
         Dim iniStr As String
         Dim iniStrLeft As String
         Dim iniStrRight As String
-        Dim intEqu As Object
-        Dim intQuarts As Object
+        Dim intEqu As Integer
+        Dim intQuarts As Integer
         Dim sr As IO.StreamReader
         Dim sysEncoding As System.Text.Encoding
         Dim strPath As String
@@ -82,7 +82,6 @@ Public Class FrmMenuOdr
 
             iniStr = sr.ReadLine
             intEqu = InStr(1, iniStr, "=")
-            If IsDBNull(intEqu) Then intEqu = 0
             If intEqu > 0 Then
 
                 iniStrLeft = Mid(iniStr, 1, intEqu - 1)

@@ -25,10 +25,10 @@ Public Class FrmSelectApp
             Dim rtn As MsgBoxResult
             rtn = MsgBox("ダウンロードセンターからのバージョンアップです。" & vbCr &
                           "ここで中止すると改めてダウンロードが必要になります。" & vbCr &
-                          "このままバージョンアップをキャンセルしますか？", CType(vbYesNo + vbCritical, MsgBoxStyle), "バージョンアップ中止確認")
+                          "このままバージョンアップをキャンセルしますか？", vbYesNo + vbCritical, "バージョンアップ中止確認")
             If rtn = MsgBoxResult.Yes Then
                 MsgBox("ダウンロードセンターからのバージョンアップはキャンセルされました。" & vbCr &
-                    "次回正常にダウンロードするためにランチャを再起動します。", CType(vbExclamation, MsgBoxStyle), "バージョンアップ中止")
+                    "次回正常にダウンロードするためにランチャを再起動します。", vbExclamation, "バージョンアップ中止")
                 Application.Exit()
                 Application.Restart()
             Else
@@ -127,7 +127,7 @@ Public Class FrmSelectApp
                         strSydFileName = strAppFolder & "\" & strWorkVersion
                         If Dir(strSydFileName) <> "" Then
                             MsgBox(stTargetApp(0) & "が起動中です。" & vbCr & vbCr &
-                                stTargetApp(0) & "を終了後、もう一度行って下さい", CType(vbCritical, MsgBoxStyle), "起動中")
+                                stTargetApp(0) & "を終了後、もう一度行って下さい", vbCritical, "起動中")
                             GoTo vbsbLauncherProcExit
                         End If
                         'システムファイルが存在する場合のみ
@@ -135,7 +135,7 @@ Public Class FrmSelectApp
                         If Dir(strSydFileName) <> "" Then
                             intvs = intvs + 1
                             If intvs > 10 Then
-                                MsgBox("Current setting.ini AppSystem LineNumber is Over 10", CType(vbCritical, MsgBoxStyle), "MaxLine=10")
+                                MsgBox("Current setting.ini AppSystem LineNumber is Over 10", vbCritical, "MaxLine=10")
                                 GoTo vbsbLauncherProcExit
                             End If
                             strUpdateSetiniB(intvs) = strWk
@@ -155,7 +155,7 @@ Public Class FrmSelectApp
                 Case Else
                     i2 = i2 + 1
                     If i2 > 5 Then
-                        MsgBox("Setting.ini Not AppSystem LineNumber is Over 5", CType(vbCritical, MsgBoxStyle), "MaxLine=5")
+                        MsgBox("Setting.ini Not AppSystem LineNumber is Over 5", vbCritical, "MaxLine=5")
                         GoTo vbsbLauncherProcExit
                     End If
                     strUpdateSetiniA(i2) = strWk
@@ -383,7 +383,7 @@ vbsbLauncherProcExit:
                         objCtrl.ForeColor = Color.Brown
                         intUpdateAppMode(intAppIX, 3) = 1
                     Else
-                        objCtrl.Text = strUpdateAppName(CInt(i))
+                        objCtrl.Text = strUpdateAppName(i)
                         objCtrl.ForeColor = Color.Black
                         intUpdateAppMode(intAppIX, 3) = 0
                     End If
@@ -396,7 +396,7 @@ vbsbLauncherProcExit:
                 End If
             Case 2
                 If objCtrl.CheckState = CheckState.Checked Then
-                    objCtrl.Text = strUpdateAppName(CInt(intAppIX)) & " （追加します）"
+                    objCtrl.Text = strUpdateAppName(intAppIX) & " （追加します）"
                     objCtrl.ForeColor = Color.Brown
                     intUpdateAppMode(intAppIX, 3) = 1
                     If QSerialNumber(intAppIX).Visible Then QSerialNumber(intAppIX).Focus()
@@ -474,7 +474,7 @@ vbsbLauncherProcExit:
         Next
         If intAppCheck = 0 Then
             If CheckZip.CheckState = CheckState.Unchecked Then
-                MsgBox("ｱﾌﾟﾘｹｰｼｮﾝの選択がありません。", CType(vbCritical, MsgBoxStyle), "未選択")
+                MsgBox("ｱﾌﾟﾘｹｰｼｮﾝの選択がありません。", vbCritical, "未選択")
                 Exit Sub
             End If
         End If
@@ -496,7 +496,7 @@ vbsbLauncherProcExit:
             End If
         Next
         If bSerialOK = False Then
-            MsgBox("ｼﾘｱﾙ番号が不正です", CType(vbCritical, MsgBoxStyle), "ｼﾘｱﾙ番号")
+            MsgBox("ｼﾘｱﾙ番号が不正です", vbCritical, "ｼﾘｱﾙ番号")
             QSerialNumber(iSerialErrCount).Focus()
             Exit Sub
         End If
@@ -506,7 +506,7 @@ vbsbLauncherProcExit:
         If CDbl(QBitError.Text) <> 0 Then
             wbui = MsgBox("運用中のAccessとビット数が異なります。" & vbCr &
                           "インストールはできますが動作の保証はできません。" & vbCr &
-                          "それでも続けますか？", CType(vbYesNo + vbCritical + vbDefaultButton2, MsgBoxStyle), "システムビット数注意")
+                          "それでも続けますか？", vbYesNo + vbCritical + vbDefaultButton2, "システムビット数注意")
             If wbui <> MsgBoxResult.Yes Then Exit Sub
         End If
 
@@ -537,9 +537,9 @@ vbsbLauncherProcExit:
                      "このランチャは一旦終了しますので" &
                      IIf(bUpdateIsDL = False, vbCr & "バージョンアップ用メディアを取り出し後に" & vbCr & "ランチャを再度起動して下さい。",
                          "改めてランチャを起動して下さい。") & "(Windows再起動は不要です)"
-            wbui = MsgBox(strMsg, CType(vbInformation, MsgBoxStyle), "終了")
+            wbui = MsgBox(strMsg, vbInformation, "終了")
         Else
-            MsgBox("バージョンアップは正しく終了できませんでした。", CType(vbCritical, MsgBoxStyle), "異常終了")
+            MsgBox("バージョンアップは正しく終了できませんでした。", vbCritical, "異常終了")
             Dim s As String = ""
             For intvs = LBound(sErrorFiles) To UBound(sErrorFiles)
                 If sErrorFiles(intvs) <> "" Then
@@ -582,7 +582,7 @@ vbsbLauncherProcExit:
 
     Private Sub pvsbExecuteUpdate(sBit As String)
         Dim sBitPath As String = IIf(sBit = "64", "x64", "x86")
-        Dim iUpdateFileCount As Object
+        Dim iUpdateFileCount As Integer
         Dim intvs As Short
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
         QCXL.Enabled = False
@@ -599,7 +599,7 @@ vbsbLauncherProcExit:
         iUpdateFileCount = 0
         iUpdateFileCount = pvfncGetUpdateFileCount(strAppSourceDrive, sBitPath)
         If iUpdateFileCount <= 0 Then
-            MsgBox("バージョンアップするファイルはありません。", CType(vbExclamation, MsgBoxStyle), "更新ファイル数無")
+            MsgBox("バージョンアップするファイルはありません。", vbExclamation, "更新ファイル数無")
             GoTo vbsbUpdateProcExit
         End If
         '-----------------------------------------------------------------------------
@@ -894,7 +894,7 @@ vbsbUpdateProcExit:
         ''' ファイル不足の為にバージョンアップ不可の場合
         '-----------------------------------------------------------------------------
         If ErrFlag = False Then
-            MsgBox("バージョンアップメディアに不具合があるようです。", CType(vbCritical, MsgBoxStyle), "バージョンアップメディアに不具合")
+            MsgBox("バージョンアップメディアに不具合があるようです。", vbCritical, "バージョンアップメディアに不具合")
             iCount = 0
         End If
         pvfncGetUpdateFileCount = iCount

@@ -17,7 +17,7 @@ Module JKP3301
     Public pbDlInfoApp() As String = New String(0) {}
     Public pbDlInfoVsn() As String = New String(0) {}
 
-    Private pvLCuDlPath = My.Application.Info.DirectoryPath & "\LC"
+    Private pvLCuDlPath As String = My.Application.Info.DirectoryPath & "\LC"
 #End Region
 
     Public Sub pbsbCheckDlVersionUp(Optional bLocalMedia As Boolean = False)

@@ -465,7 +465,7 @@ Module Module2
     ''' Initializers in this module run in textual order, so this line must stay above the two paths
     ''' built from it; moved below them, they would start with an empty folder.
     ''' </summary>
-    Public pbWebSavePath = My.Application.Info.DirectoryPath & "\DL"
+    Public pbWebSavePath As String = My.Application.Info.DirectoryPath & "\DL"
     Public pbDLedFile As String = pbWebSavePath & "\DownLoaded.zip"
     Public pbUnzipPath As String = pbWebSavePath & "\Unzip"
 

@@ -106,9 +106,6 @@ Public Class Form1
 
         If QSourceLauncher.Text = "" Then
             sTmp = My.Application.Info.DirectoryPath & "\LC\MIBEDEX.exe"
-            If sTmp Is Nothing Then
-                sTmp = ""
-            End If
             If System.IO.File.Exists(sTmp) Then
                 QSourceLauncher.Text = sTmp
             End If
@@ -161,13 +158,12 @@ Public Class Form1
 
     Private Sub QCXL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QCXL.Click
         Dim sTgt As String = QTargetLauncher.Text
-        Dim objResult As Process
 
         ' A failure to start the launcher is ignored, and the program exits either way.
         If bNormalCalled = True And sTgt <> "" Then
 
             Try
-                objResult = Process.Start(sTgt)
+                Process.Start(sTgt)
             Catch ex As Exception
             End Try
 
@@ -258,7 +254,6 @@ Public Class Form1
         Dim iStyle As MsgBoxStyle
         Dim iRslt As Integer
         Dim sTgt As String = QTargetLauncher.Text
-        Dim objResult As Process
 
         bOK = True
         sMsg = ""
@@ -296,7 +291,7 @@ Public Class Form1
                     Try
                         ' If the start throws, Application.Exit is skipped and the form stays open
                         ' after the message.
-                        objResult = Process.Start(sTgt)
+                        Process.Start(sTgt)
                         Application.Exit()
                     Catch ex As Exception
                         MsgBox(ex.Message)

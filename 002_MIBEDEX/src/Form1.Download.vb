@@ -6,8 +6,6 @@ Imports System.Text
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
-    'Windows フォーム デザイナーで必要です。
-
     Private Sub pvsbExecuteDlUpdate()
         '********************************
         '*ダウンロード更新関連処理*
@@ -354,7 +352,6 @@ Exit_Routin:
         idx = CInt(Replace(sName, "QrunApp", ""))
 
         QrunButton(idx).Focus()
-        Dim bMenuCRC As Boolean = True
         pbintMenuID = idx
     End Sub
 

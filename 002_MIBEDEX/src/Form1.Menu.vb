@@ -200,7 +200,6 @@ Partial Class Form1
                     ' WaitForExit blocks the UI thread, so the menu does not respond until the
                     ' tool exits.
                     pprocess.WaitForExit()
-                    Dim ret As Integer = pprocess.ExitCode
                 Catch ex As Exception
                     ' This catches failures to start the process or to wait on it. A missing exe
                     ' is reported separately below.
@@ -517,7 +516,6 @@ Partial Class Form1
                 Try
                     pprocess = System.Diagnostics.Process.Start(epath, strNub)
                     pprocess.WaitForExit()
-                    Dim ret As Integer = pprocess.ExitCode
                 Catch ex As Exception
                     MsgBox("不明なｴﾗｰで実行できませんでした。", _
                            MsgBoxStyle.Critical, _

@@ -325,7 +325,6 @@ AtEr:
         Dim strAppClr(10) As String
         Dim strAppCal(10) As String
         Dim cnt As Short
-        Dim cnt2 As Integer
 
         For cnt = 0 To 10
             strAppNames(cnt) = ""

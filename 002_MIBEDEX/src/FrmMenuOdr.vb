@@ -228,17 +228,11 @@ l_Error:
         blnReActivate = True
 
 
-        Dim objForm As System.Windows.Forms.Form
-
-        objForm = Me
-        objForm.Hide()
-        objForm = Nothing
+        Me.Hide()
 
         ' Form1 is hidden and shown again so the main menu is redisplayed after the file changes.
-        objForm = My.Forms.Form1
-        objForm.Hide()
-        objForm.Show()
-        objForm = Nothing
+        My.Forms.Form1.Hide()
+        My.Forms.Form1.Show()
 
     End Sub
 
@@ -362,12 +356,10 @@ l_Error:
     Private Sub pvsbUpdateSettingini()
         Dim intAppSystemCount As Integer
         Dim intValidCount As Integer
-        Dim DirectoryPass As String
         Dim strDestination As String
         Dim sWriter As System.IO.StreamWriter
 
-        DirectoryPass = My.Application.Info.DirectoryPath
-        strDestination = DirectoryPass + "\setting.ini"
+        strDestination = My.Application.Info.DirectoryPath + "\setting.ini"
 
         Try
             sWriter = New System.IO.StreamWriter(strDestination)

@@ -439,7 +439,6 @@ vbsbLauncherProcExit:
         Dim ctlname As String = CType(sender, TextBox).Name
         Dim stradds As String = "_QSerialNumber"
         Dim intAppIX As Integer = CType(ctlname.Substring(stradds.Length, ctlname.Length - stradds.Length), Integer)
-        Dim objCurrentCtrl As Control = QSerialNumber(intAppIX)
         If e.KeyCode = Keys.Enter Then
             pvsbMoveFocus(CShort(Keys.Enter), intAppIX, 9, OKButton)
         End If
@@ -462,8 +461,6 @@ vbsbLauncherProcExit:
         Dim intvs As Short, intAppCheck As Short, strMsg As String, wbui As MsgBoxResult
         Dim strBit As String
         strBit = IIf(QSelctX86.Checked, "32", "64")
-        Dim strSetting As String, intxBIT As Integer
-        strSetting = ""
 
         intAppCheck = 0
         For intvs = 0 To 9
@@ -516,8 +513,7 @@ vbsbLauncherProcExit:
         strMsg = "バージョンアップを行います。" & vbCr &
             "(システムは" & strBit & "ビット版です)" & vbCr & vbCr &
             "続けてもよろしいですか？"
-        intxBIT = vbYesNo + vbInformation
-        wbui = MsgBox(strMsg, intxBIT, "続行確認")
+        wbui = MsgBox(strMsg, vbYesNo + vbInformation, "続行確認")
         If wbui <> MsgBoxResult.Yes Then Exit Sub
         '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         'バージョンアップ処理
@@ -624,7 +620,6 @@ vbsbLauncherProcExit:
 
         Dim strModuelFolder As String
         Dim strTargetFolder As String
-        str1stChar = strAppFolder
         strTargetFolder = strAppFolder
         str1stChar = Microsoft.VisualBasic.Right(strTargetFolder, 1)
         If str1stChar = "\" Then

@@ -19,7 +19,6 @@ Friend Class FrmSetMenuCaption
 
     Private Sub DispName_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles DispName.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
-        Dim Shift As Short = eventArgs.KeyData \ &H10000
         ' Enter only moves focus to OKButton; it does not save.
         If KeyCode = 13 Then
 
@@ -69,12 +68,8 @@ Friend Class FrmSetMenuCaption
 
                 ' Hiding and showing the main menu makes it redraw with the new caption and
                 ' colour.
-                Dim myform As Form = Form1
-                myform.Hide()
-                myform.Show()
-
-
-                myform = Nothing
+                Form1.Hide()
+                Form1.Show()
 
 
             Else

@@ -221,38 +221,14 @@ Module Module2
     ''' </summary>
     Public Function pbfncGetAccessVersion(ByRef strFileName As String) As String
 
-        Dim objVerInfo As System.Diagnostics.FileVersionInfo
         Dim strBuff As String
-        Dim sCrLf As String = Environment.NewLine
-        Dim sMsg As String = String.Empty
-
-
-
-        Dim strFileVer As String
         Dim strFileMajorPart As String
-        Dim strFileMinorPart As String
-        Dim strFileBuildPart As String
-        Dim strFilePrivatePart As String
-        Dim strProductVer As String
-        Dim strProductMajorPart As String
-        Dim strProductMinorPart As String
-        Dim strProductBuildPart As String
-        Dim strProductPrivatePart As String
 
 
         strBuff = ""
         With System.Diagnostics.FileVersionInfo.GetVersionInfo(strFileName) '//取得
 
-            strFileVer = .FileVersion             'ファイルバージョン
             strFileMajorPart = CStr(.FileMajorPart)    'ファイルバージョン：メジャー
-            strFileMinorPart = CStr(.FileMinorPart)    'ファイルバージョン：マイナー
-            strFileBuildPart = CStr(.FileBuildPart)    'ファイルバージョン：ビルド
-            strFilePrivatePart = CStr(.FilePrivatePart) 'ファイルバージョン：プライベート
-            strProductVer = .ProductVersion               '製品バージョン
-            strProductMajorPart = CStr(.ProductMajorPart)       '製品バージョン：メジャー
-            strProductMinorPart = CStr(.ProductMinorPart)       '製品バージョン：マイナー
-            strProductBuildPart = CStr(.ProductBuildPart)       '製品バージョン：ビルド
-            strProductPrivatePart = CStr(.ProductPrivatePart)    '製品バージョン：プライベート
 
             strBuff = strFileMajorPart
 

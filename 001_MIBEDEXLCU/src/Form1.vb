@@ -95,10 +95,9 @@ Public Class Form1
             bNormalCalled = True
         End If
 
-        ' This is the same path as sDefaultPath joined with sExeName. It is used only if that file
-        ' exists.
+        ' The launcher in the default folder is used only if that file exists.
         If QTargetLauncher.Text = "" Then
-            sTmp = "C:\DORRODOR_Apps\App3300\MIBEDEX.exe"
+            sTmp = sDefaultPath & "\" & sExeName
             If System.IO.File.Exists(sTmp) Then
                 QTargetLauncher.Text = sTmp
             End If
@@ -198,7 +197,7 @@ Public Class Form1
                         Dim verInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(QTargetLauncher.Text)
                         QTargetLauncherVsn.Text = verInfo.FileVersion
                     Else
-                        MsgBox("指定のプログラム" & Chr(13) & fileDialog.FileName & Chr(13) & "はランチャではありません。", MsgBoxStyle.Critical, "MIBEDEX.exe でなければなりません")
+                        MsgBox("指定のプログラム" & vbCr & fileDialog.FileName & vbCr & "はランチャではありません。", MsgBoxStyle.Critical, "MIBEDEX.exe でなければなりません")
                     End If
                 End If
 
@@ -234,7 +233,7 @@ Public Class Form1
                         QSourceLauncher.Text = fileDialog.FileName
                         QSourceLauncherVsn.Text = PvfncGetVerInfo(QSourceLauncher.Text)
                     Else
-                        MsgBox("指定のプログラム" & Chr(13) & fileDialog.FileName & Chr(13) & "はランチャではありません。", MsgBoxStyle.Critical, "MIBEDEX.exe でなければなりません")
+                        MsgBox("指定のプログラム" & vbCr & fileDialog.FileName & vbCr & "はランチャではありません。", MsgBoxStyle.Critical, "MIBEDEX.exe でなければなりません")
                     End If
                 End If
 
@@ -275,11 +274,11 @@ Public Class Form1
             iStyle = MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2
         End If
 
-        iRslt = MsgBox(sMsg & Chr(13) & "続けますか？", iStyle, "バージョンアップ確認")
+        iRslt = MsgBox(sMsg & vbCr & "続けますか？", iStyle, "バージョンアップ確認")
         If iRslt = MsgBoxResult.Yes Then
             If bOK = False Then
                 ' A second confirmation, again defaulting to No, is required before a downgrade.
-                iRslt = MsgBox(sMsg & Chr(13) & "本当によろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "再確認")
+                iRslt = MsgBox(sMsg & vbCr & "本当によろしいですか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "再確認")
             End If
 
             If iRslt = MsgBoxResult.Yes Then
@@ -298,7 +297,7 @@ Public Class Form1
                     End Try
                 Else
                     'An unidentified error occurred and Version up failed.
-                    MessageBox.Show(Me, "不明な理由でバージョンアップできませんでした。" & Chr(13) & "ランチャはもとのままです。",
+                    MessageBox.Show(Me, "不明な理由でバージョンアップできませんでした。" & vbCr & "ランチャはもとのままです。",
                                         "バージョンアップ失敗",
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End If

@@ -239,9 +239,8 @@ Partial Class Form1
         Select Case lngStartupWindowSize
             Case AppWinStyle.MaximizedFocus
                 strCap = "最大化"
-                ' 256 is MsgBoxStyle.DefaultButton2, so the preselected button becomes "No". With
-                ' 0, the preselected button is "Yes".
-                rtnV = 256
+                ' DefaultButton2 makes "No" the preselected button. With 0, it is "Yes".
+                rtnV = MsgBoxStyle.DefaultButton2
             Case AppWinStyle.NormalFocus
                 strCap = "前回終了時のｻｲｽﾞ"
                 rtnV = 0

@@ -105,8 +105,7 @@ AtEr:
             Exit Sub
         End If
 
-        ' Shell style 2 opens the window minimized with focus.
-        Dim winStyle As Integer = 2
+        Dim winStyle As Integer = AppWinStyle.MinimizedFocus
         Dim slshPath As String = """" + strPath + """"
         ' This keeps the folder of strPath without its last backslash.
         ' "C:\A\System\Optional\JKK3000WRV.sye" gives "C:\A\System\Optional", and JIKRSYS.sys is
@@ -135,7 +134,7 @@ AtEr:
             Exit Sub
         End If
 
-        Dim winStyle As Integer = 2
+        Dim winStyle As Integer = AppWinStyle.MinimizedFocus
         Dim slshPath As String = """" + strPath + """"
         Dim syspath As String = Strings.Left(strPath, InStrRev(strPath, "\", , CompareMethod.Text) - 1)
         Dim refferTojkzsys As String = syspath + "\JIKRSYS.sys"
@@ -161,7 +160,7 @@ AtEr:
             Exit Sub
         End If
 
-        Dim winStyle As Integer = 2
+        Dim winStyle As Integer = AppWinStyle.MinimizedFocus
         Dim slshPath As String = """" + strPath + """"
         Dim syspath As String = Strings.Left(strPath, InStrRev(strPath, "\", , CompareMethod.Text) - 1)
         Dim refferTojkzsys As String = syspath + "\JIKRSYS.sys "
@@ -187,7 +186,7 @@ AtEr:
             Exit Sub
         End If
 
-        Dim winStyle As Integer = 2
+        Dim winStyle As Integer = AppWinStyle.MinimizedFocus
         Dim slshPath As String = """" + strPath + """"
         Dim syspath As String = Strings.Left(strPath, InStrRev(strPath, "\", , CompareMethod.Text) - 1)
         Dim refferTojkzsys As String = syspath + "\JIKRSYS.sys "

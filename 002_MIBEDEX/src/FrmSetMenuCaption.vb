@@ -20,7 +20,7 @@ Friend Class FrmSetMenuCaption
     Private Sub DispName_KeyDown(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles DispName.KeyDown
         Dim KeyCode As Short = eventArgs.KeyCode
         ' Enter only moves focus to OKButton; it does not save.
-        If KeyCode = 13 Then
+        If KeyCode = Keys.Enter Then
 
             OKButton.Focus()
 
@@ -184,7 +184,7 @@ Friend Class FrmSetMenuCaption
 
     Private Sub QResetColor_Click(sender As Object, e As EventArgs) Handles QResetColor.Click
         Dim xc As MsgBoxResult
-        xc = MsgBox("既定の色にしますか？ または変更前に戻しますか？" & Chr(13) & "　はい 　既定の色にする" & Chr(13) & "　いいえ  変更前に戻す" & Chr(13) & "　" & "ｷｬﾝｾﾙ  何もしません。", MsgBoxStyle.YesNoCancel, "色を戻します")
+        xc = MsgBox("既定の色にしますか？ または変更前に戻しますか？" & vbCr & "　はい 　既定の色にする" & vbCr & "　いいえ  変更前に戻す" & vbCr & "　" & "ｷｬﾝｾﾙ  何もしません。", MsgBoxStyle.YesNoCancel, "色を戻します")
         Select Case xc
             Case MsgBoxResult.Yes
                 DispName.BackColor = pbsgGetDefaultColor(strAppDbs(pbintMenuID))

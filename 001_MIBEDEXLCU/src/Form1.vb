@@ -431,7 +431,7 @@ Public Class Form1
     ''' missing file or a read failure.
     ''' </summary>
     Private Function pvfncGetProductName(ByVal sFile As String) As String
-        Dim sVersion As String = ""
+        Dim sName As String = ""
         Dim verInfo As FileVersionInfo
 
         If sFile <> "" Then
@@ -440,14 +440,14 @@ Public Class Form1
 
                     verInfo = FileVersionInfo.GetVersionInfo(sFile)
 
-                    sVersion = verInfo.ProductName
+                    sName = verInfo.ProductName
                 End If
 
             Catch ex As Exception
             End Try
         End If
 
-        Return sVersion
+        Return sName
 
     End Function
 

@@ -343,7 +343,7 @@ AtEr:
         Dim strLine As String
         Dim iSep As Integer
         Dim strVL As String
-        Dim strAppName As String, strDb_strAppIconFile As String = ""
+        Dim strAppName As String, strDb As String = ""
         Dim strIconFile As String
         Dim strAppStartupKey As String = ""
         Dim strColor As String = ""
@@ -371,14 +371,14 @@ AtEr:
                         ' slot numbers follow the order of lines in the file. Slots start at 1.
                         cnt = cnt + 1
 
-                        strAppName = "" : strDb_strAppIconFile = "" : strIconFile = ""
+                        strAppName = "" : strDb = "" : strIconFile = ""
                         strAppStartupKey = "" : strColor = "" : strAppDayWeekCalendar = ""
-                        Call pvsbGetAppParams(strWord, strAppName, strDb_strAppIconFile, strIconFile,
+                        Call pvsbGetAppParams(strWord, strAppName, strDb, strIconFile,
                                               strAppStartupKey, strColor, strAppDayWeekCalendar)
 
                         If strAppName <> "未登録" Then
                             strAppNm(cnt) = strAppName
-                            strAppDir(cnt) = strDb_strAppIconFile
+                            strAppDir(cnt) = strDb
                             strAppIcon(cnt) = strIconFile
                             strAppKey(cnt) = strAppStartupKey
                             strAppClr(cnt) = strColor

@@ -24,7 +24,7 @@ Public Class FrmMenuOdr
         rgbBtnColor(0) = _QrunApp0.BackColor
 
         For intCount As Integer = 0 To 9
-            With Button(intCount)
+            With QrunButton(intCount)
                 ' All ten slot buttons share one handler, attached here because the designer wires
                 ' no Click handler for them.
                 AddHandler .Click, AddressOf QrunApp_Click
@@ -34,7 +34,7 @@ Public Class FrmMenuOdr
         sbGetSettingini()
 
     End Sub
-    Private Function Button(ByVal index As Integer) As System.Windows.Forms.Button
+    Private Function QrunButton(ByVal index As Integer) As System.Windows.Forms.Button
         ' The lookup is by name in the form's own Controls collection, so the slot buttons must
         ' stay direct children of the form and keep the _QrunApp prefix, or this returns Nothing.
         Return CType(Me.Controls("_QrunApp" & index.ToString), System.Windows.Forms.Button)
@@ -43,9 +43,9 @@ Public Class FrmMenuOdr
     Private Sub DRemove_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DRemove.Click
         ' 登録去フ 
         If intSelectedBtnID < 0 Then Exit Sub
-        Dim result As MsgBoxResult = MsgBox(Button(intSelectedBtnID).Text & " を除去しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "除去確認")
+        Dim result As MsgBoxResult = MsgBox(QrunButton(intSelectedBtnID).Text & " を除去しますか？", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "除去確認")
         If result = MsgBoxResult.Yes Then
-            Button(intSelectedBtnID).Text = "未登録"
+            QrunButton(intSelectedBtnID).Text = "未登録"
             ' The placeholder keeps the slot in place and matches the padding line written by
             ' pvsbUpdateSettingini.
             strSettinginiBufferB(intSelectedBtnID) = "AppSystem=未登録,未登録,未登録,未登録,,,"
@@ -120,7 +120,7 @@ Public Class FrmMenuOdr
                     intAppCount = intCountA
                 End If
             End If
-            Button(intCountA).Text = strAppMei(intCountA)
+            QrunButton(intCountA).Text = strAppMei(intCountA)
         Next
 
         ' With fewer used slots, slots 0 to 5 are still shown.
@@ -133,80 +133,80 @@ Public Class FrmMenuOdr
         Select Case intAppCount
             Case 5
                 For intCountA = 0 To 9
-                    Button(intCountA).Height = 38
+                    QrunButton(intCountA).Height = 38
                 Next intCountA
-                Button(6).Visible = False
-                Button(7).Visible = False
-                Button(8).Visible = False
-                Button(9).Visible = False
+                QrunButton(6).Visible = False
+                QrunButton(7).Visible = False
+                QrunButton(8).Visible = False
+                QrunButton(9).Visible = False
                 intInterval = 4
 
                 For intCountA = 1 To 5
                     ' Case 5 keeps the designer Top of 17 for button 0. With height 38 and gap 4,
                     ' button 1 sits at 59 and button 5 at 227.
-                    Button(intCountA).Top = Button(intCountA - 1).Top + Button(0).Height + intInterval
+                    QrunButton(intCountA).Top = QrunButton(intCountA - 1).Top + QrunButton(0).Height + intInterval
                 Next intCountA
 
             Case 6
                 For intCountA = 0 To intAppCount
-                    Button(intCountA).Height = 33
+                    QrunButton(intCountA).Height = 33
                 Next intCountA
-                Button(6).Visible = True
-                Button(7).Visible = False
-                Button(8).Visible = False
-                Button(9).Visible = False
+                QrunButton(6).Visible = True
+                QrunButton(7).Visible = False
+                QrunButton(8).Visible = False
+                QrunButton(9).Visible = False
                 intInterval = 3
-                Button(0).Top = 17
+                QrunButton(0).Top = 17
 
                 For intCountA = 1 To 6
-                    Button(intCountA).Top = Button(intCountA - 1).Top + Button(0).Height + intInterval
+                    QrunButton(intCountA).Top = QrunButton(intCountA - 1).Top + QrunButton(0).Height + intInterval
                 Next intCountA
 
             Case 7
                 For intCountA = 0 To intAppCount
-                    Button(intCountA).Height = 30
+                    QrunButton(intCountA).Height = 30
                 Next intCountA
-                Button(6).Visible = True
-                Button(7).Visible = True
-                Button(8).Visible = False
-                Button(9).Visible = False
+                QrunButton(6).Visible = True
+                QrunButton(7).Visible = True
+                QrunButton(8).Visible = False
+                QrunButton(9).Visible = False
                 intInterval = 2
-                Button(0).Top = 17
+                QrunButton(0).Top = 17
 
                 For intCountA = 1 To 7
-                    Button(intCountA).Top = Button(intCountA - 1).Top + Button(0).Height + intInterval
+                    QrunButton(intCountA).Top = QrunButton(intCountA - 1).Top + QrunButton(0).Height + intInterval
                 Next intCountA
 
             Case 8
                 For intCountA = 0 To intAppCount
-                    Button(intCountA).Height = 29
+                    QrunButton(intCountA).Height = 29
                 Next intCountA
-                Button(6).Visible = True
-                Button(7).Visible = True
-                Button(8).Visible = True
-                Button(9).Visible = False
+                QrunButton(6).Visible = True
+                QrunButton(7).Visible = True
+                QrunButton(8).Visible = True
+                QrunButton(9).Visible = False
                 intInterval = 0
-                Button(0).Top = 17
+                QrunButton(0).Top = 17
 
                 For intCountA = 1 To 8
-                    Button(intCountA).Top = Button(intCountA - 1).Top + Button(0).Height + intInterval
+                    QrunButton(intCountA).Top = QrunButton(intCountA - 1).Top + QrunButton(0).Height + intInterval
                 Next intCountA
 
             Case 9
                 For intCountA = 0 To intAppCount
-                    Button(intCountA).Height = 26
+                    QrunButton(intCountA).Height = 26
                 Next intCountA
-                Button(6).Visible = True
-                Button(7).Visible = True
-                Button(8).Visible = True
-                Button(9).Visible = True
+                QrunButton(6).Visible = True
+                QrunButton(7).Visible = True
+                QrunButton(8).Visible = True
+                QrunButton(9).Visible = True
                 intInterval = 0
-                Button(0).Top = 17
+                QrunButton(0).Top = 17
 
                 ' Nine 26-pixel steps from 17 put button 9 at 251, ending at 277, above the OK row
                 ' at 289.
                 For intCountA = 1 To 9
-                    Button(intCountA).Top = Button(intCountA - 1).Top + Button(0).Height + intInterval
+                    QrunButton(intCountA).Top = QrunButton(intCountA - 1).Top + QrunButton(0).Height + intInterval
                 Next intCountA
 
         End Select
@@ -242,8 +242,8 @@ l_Error:
         Dim ctlQrunApSwap(1) As Control
         Dim intAppCountEx As Int16
 
-        ctlQrunApSwap(0) = Button(intSelectedBtnID)
-        ctlQrunApSwap(1) = Button(intSelectedBtnID + 1)
+        ctlQrunApSwap(0) = QrunButton(intSelectedBtnID)
+        ctlQrunApSwap(1) = QrunButton(intSelectedBtnID + 1)
 
         intAppCountEx = intAppCount - 1
 
@@ -270,7 +270,7 @@ l_Error:
         ' The highlight is redrawn on the shown slots with rgbBtnColor(1), the colour last set in
         ' QrunApp_Click.
         For i = 0 To intAppCount
-            ctlQrunApSwap(0) = Button(i)
+            ctlQrunApSwap(0) = QrunButton(i)
             If i = intSelectedBtnID Then
                 ctlQrunApSwap(0).Font = New Font(ctlQrunApSwap(0).Font, FontStyle.Bold)
                 ctlQrunApSwap(0).BackColor = rgbBtnColor(1)
@@ -286,8 +286,8 @@ l_Error:
         Dim ctlQrunApSwap(1) As Control
 
 
-        ctlQrunApSwap(0) = Button(intSelectedBtnID)
-        ctlQrunApSwap(1) = Button(intSelectedBtnID - 1)
+        ctlQrunApSwap(0) = QrunButton(intSelectedBtnID)
+        ctlQrunApSwap(1) = QrunButton(intSelectedBtnID - 1)
 
         ' Slot 0 cannot move up.
         If intSelectedBtnID <= 0 Then
@@ -309,7 +309,7 @@ l_Error:
         End If
 
         For i = 0 To intAppCount
-            ctlQrunApSwap(0) = Button(i)
+            ctlQrunApSwap(0) = QrunButton(i)
             If i = intSelectedBtnID Then
                 ctlQrunApSwap(0).Font = New Font(ctlQrunApSwap(0).Font, FontStyle.Bold)
                 ctlQrunApSwap(0).BackColor = rgbBtnColor(1)
@@ -332,13 +332,13 @@ l_Error:
 
         ' The numeric suffix is the slot index, so "_QrunApp7" gives 7.
         intBtnID = CInt(strCommand.Substring(strValue.Length, strCommand.Length - strValue.Length))
-        btnWork = Button(intBtnID)
+        btnWork = QrunButton(intBtnID)
         btnWork.Font = New Font(btnWork.Font, FontStyle.Bold)
 
         intSelectedBtnID = CShort(intBtnID)
 
         For intCount = 0 To 9
-            btnWork = Button(intCount)
+            btnWork = QrunButton(intCount)
             If intCount = intSelectedBtnID Then
                 ' --******** 対象確定 ***********
                 rgbBtnColor(1) = pbbtnColor(intCount + 1)   '　−動的共通変数 ********

@@ -615,14 +615,14 @@ vbsbLauncherProcExit:
         'Module関連フォルダの設定
         '------------------------------------------------------------------------------
 
-        Dim str1stChar As String
+        Dim strLastChar As String
 
 
         Dim strModuelFolder As String
         Dim strTargetFolder As String
         strTargetFolder = strAppFolder
-        str1stChar = Microsoft.VisualBasic.Right(strTargetFolder, 1)
-        If str1stChar = "\" Then
+        strLastChar = Microsoft.VisualBasic.Right(strTargetFolder, 1)
+        If strLastChar = "\" Then
             strTargetFolder = Mid(strTargetFolder, 1, Len(strTargetFolder) - 1)
         Else
             '(Do nothing)

@@ -2,7 +2,7 @@ Module JKP3301
 #Region "定数"
     Private Const pvDlVerInfo As String = "https://downloads.example/MIBEDEX/DL/MIBEDEX_Version.inf" ':ダウンロードセットアップバージョン情報
     Private Const pvDlLCUexe As String = "https://downloads.example/MIBEDEX/Launcher/MIBEDEXLCU.exe" ':ランチャアップデート用プログラム
-    Private Const pbDlLCUzip As String = "https://downloads.example/MIBEDEX/Launcher/Launcher.zip" ':ランチャアップデート用本体
+    Private Const pvDlLCUzip As String = "https://downloads.example/MIBEDEX/Launcher/Launcher.zip" ':ランチャアップデート用本体
 #End Region
 
 
@@ -167,7 +167,7 @@ Module JKP3301
         If bSuccess Then
             downloadClient = New Net.WebClient
             AddHandler downloadClient.DownloadFileCompleted, AddressOf downloadClient_DownloadFileCompleted
-            Dim utZ As New Uri(pbDlLCUzip)
+            Dim utZ As New Uri(pvDlLCUzip)
             Try
                 downloadClient.DownloadFile(utZ, strLCzip)
                 bSuccess = True

@@ -86,14 +86,12 @@ Partial Class Form1
     Private Function pvfncBlnUpdateMedia(ByRef strDrive As String, _
                                          ByRef strUpdateVirsion As String) As Boolean
         Dim strUpdInfo() As String = New String(1) {}   '0:-.inf 1:-.zip
-        Dim strUpdFolder As String
         Dim strkey As String
         Dim strVal As String
         Dim blnRtn As Boolean = False
 
         strUpdInfo(0) = strDrive & "MIBEDEX_Update.inf"
         strUpdInfo(1) = strDrive & "\MIBEDEX_Update.zip"
-        strUpdFolder = strDrive & "\UpdateFiles"
 
         If System.IO.File.Exists(strUpdInfo(0)) And System.IO.File.Exists(strUpdInfo(1)) Then
             blnRtn = True

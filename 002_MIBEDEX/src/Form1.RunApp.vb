@@ -37,7 +37,6 @@ Partial Friend Class Form1
 
     Private Sub mnbar_QOPTDel_Click(eventSender As Object, eventArgs As EventArgs) Handles mnbar_QOPTDel.Click
         On Error GoTo AtEr
-        Dim bOK As Boolean = False
         Dim strFiles(1) As String
 
         If MsgBox("旧ﾃﾞｰﾀｺﾝﾊﾞｰﾄ機能を除去します。" + vbCr + vbCr +
@@ -97,7 +96,6 @@ AtEr:
 
     Private Sub mnbar_QOPTK_Click(eventSender As Object, eventArgs As EventArgs) Handles mnbar_QOPTK.Click
         On Error GoTo AtEr
-        Dim iRslt As Integer
         Dim strPath As String = My.Application.Info.DirectoryPath + "\System\Optional\JKK3000WRV.sye"
 
         If Dir(strPath) = "" Then
@@ -114,7 +112,7 @@ AtEr:
         Dim refferTojkzsys As String = syspath + "\JIKRSYS.sys "
 
         ' ｼｽﾃﾑﾌｧｲﾙの転送先
-        iRslt = Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
+        Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
 
 AtE:
         Exit Sub
@@ -126,7 +124,6 @@ AtEr:
 
     Private Sub mnbar_QOPTR_Click(eventSender As Object, eventArgs As EventArgs) Handles mnbar_QOPTR.Click
         On Error GoTo AtEr
-        Dim iRslt As Integer
         Dim strPath As String = My.Application.Info.DirectoryPath + "\System\Optional\JKR3000WRV.sye"
 
         If Dir(strPath) = "" Then
@@ -140,7 +137,7 @@ AtEr:
         Dim refferTojkzsys As String = syspath + "\JIKRSYS.sys"
 
         ' ｼｽﾃﾑﾌｧｲﾙの転送先
-        iRslt = Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
+        Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
 
 AtE:
         Exit Sub
@@ -152,7 +149,6 @@ AtEr:
 
     Private Sub mnbar_QOPTB_Click(sender As Object, e As EventArgs) Handles mnbar_QOPTB.Click
         On Error GoTo AtEr
-        Dim iRslt As Integer
         Dim strPath As String = My.Application.Info.DirectoryPath + "\System\Optional\JKB3000WRV.sye"
 
         If Dir(strPath) = "" Then
@@ -166,7 +162,7 @@ AtEr:
         Dim refferTojkzsys As String = syspath + "\JIKRSYS.sys "
 
         ' ｼｽﾃﾑﾌｧｲﾙの転送先
-        iRslt = Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
+        Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
 
 AtE:
         Exit Sub
@@ -178,7 +174,6 @@ AtEr:
 
     Private Sub mnbar_QOPTZ_Click(sender As Object, e As EventArgs) Handles mnbar_QOPTZ.Click
         On Error GoTo AtEr
-        Dim iRslt As Integer
         Dim strPath As String = My.Application.Info.DirectoryPath + "\System\Optional\JKZ3000WRV.sye"
 
         If Dir(strPath) = "" Then
@@ -192,7 +187,7 @@ AtEr:
         Dim refferTojkzsys As String = syspath + "\JIKRSYS.sys "
 
         ' ｼｽﾃﾑﾌｧｲﾙの転送先
-        iRslt = Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
+        Shell(AccessPath + " /runtime " + slshPath + " /nostartup /user suser /pwd YOUR_PASSWORD /wrkgrp """ + refferTojkzsys + """", winStyle, False)
 
 AtE:
         Exit Sub
@@ -236,7 +231,6 @@ AtEr:
     Private Sub pvsbResetAppDup(ByRef strdbPath As String, ByRef blnOK As Boolean)
         On Error GoTo AtEr
         Dim strFilePath As String
-        Dim strFile As String
 
         blnOK = False
         ' The returned file is deleted without an existence check. A missing file is handled as
@@ -269,7 +263,6 @@ AtEr:
     ' ｼｽﾃﾑ・アプリケーション検索
     Private Sub pvsbAutoSearch()
         Dim strPath As String
-        Dim strFile As String
         Dim bysFound As Boolean = False
         Dim strAccess As String = "MSACCESS.EXE"
         Dim AccessComFile As String
@@ -348,7 +341,6 @@ AtEr:
         Dim strAppStartupKey As String = ""
         Dim strColor As String = ""
         Dim strAppDayWeekCalendar As String = ""
-        Dim iType As Short = 0
 
         Dim sr As StreamReader = Nothing
         Try
@@ -414,7 +406,6 @@ AtEr:
         Dim iCtAppEx As Integer = 0
 
         For cnt = 1 To 10
-            strFile = ""
             If strAppDir(cnt) <> "" Then
                 AccessComFile = strPath + "\" + strAppDir(cnt)
                 AccessFileCount = -1
@@ -422,7 +413,6 @@ AtEr:
 
                 If OK Then
                     If AccessFileCount <> -1 Then
-                        strFile = AccessResFiles(AccessFileCount)
 
                         bAppOK = True
                         blnExistApp(cnt) = True

@@ -251,11 +251,7 @@ errHandle:
     Private Sub ButtonEnable()
 
         Dim idx As Short
-        Dim iht As Short
-        Dim plus As Short
         Dim indent As Short
-        Dim szHeight As Short
-        Dim topPos4 As Short
         For idx = 1 To 10
             cmdbtnRunApp(idx).Enabled = EnableCheck(strAppPath(idx))
             mnubarRunApp(idx).Enabled = cmdbtnRunApp(idx).Enabled
@@ -278,7 +274,6 @@ errHandle:
                 For idx = 2 To 6
                     cmdbtnRunApp(idx).Top = cmdbtnRunApp(idx - 1).Top + cmdbtnRunApp(1).Height + indent
                 Next
-                szHeight = 600 : iht = 3120 : plus = 240 : topPos4 = 4200
             Case 7
                 For idx = 1 To 10
                     cmdbtnRunApp(idx).Height = 32
@@ -291,7 +286,6 @@ errHandle:
                 For idx = 2 To 7
                     cmdbtnRunApp(idx).Top = cmdbtnRunApp(idx - 1).Top + cmdbtnRunApp(1).Height + indent
                 Next
-                szHeight = 600 : iht = 3120 : plus = 240 : topPos4 = 4200
             Case 8
                 For idx = 1 To 10
                     cmdbtnRunApp(idx).Height = 30
@@ -304,7 +298,6 @@ errHandle:
                 For idx = 2 To 8
                     cmdbtnRunApp(idx).Top = cmdbtnRunApp(idx - 1).Top + cmdbtnRunApp(1).Height + indent
                 Next
-                szHeight = 600 : iht = 3120 : plus = 240 : topPos4 = 4440
             Case 9
                 For idx = 1 To 10
                     cmdbtnRunApp(idx).Height = 29
@@ -317,7 +310,6 @@ errHandle:
                 For idx = 2 To 9
                     cmdbtnRunApp(idx).Top = cmdbtnRunApp(idx - 1).Top + cmdbtnRunApp(1).Height + indent
                 Next
-                szHeight = 600 : iht = 3120 : plus = 240 : topPos4 = 4440
             Case 10
                 For idx = 1 To 10
                     cmdbtnRunApp(idx).Height = 27
@@ -330,7 +322,6 @@ errHandle:
                 For idx = 2 To 10
                     cmdbtnRunApp(idx).Top = cmdbtnRunApp(idx - 1).Top + cmdbtnRunApp(1).Height + indent
                 Next
-                szHeight = 600 : iht = 3120 : plus = 240 : topPos4 = 4440
         End Select
 
         ' Only visible, enabled buttons move their version label. The other labels keep their
@@ -410,7 +401,6 @@ errHandle:
         Try
             iCnt = 0
             idx = 0
-            Dim blnIdxBreak As Boolean = False
             sr = New System.IO.StreamReader(wkPath, enc)
             Do Until sr.EndOfStream
 

@@ -61,7 +61,6 @@ Public Class FrmMenuOdr
         Const conAppSystem As String = "AppSystem"
         Dim iniStr As String
         Dim iniStrLeft As String
-        Dim iniStrRight As String
         Dim intEqu As Integer
         Dim intQuarts As Integer
         Dim sr As IO.StreamReader
@@ -85,7 +84,6 @@ Public Class FrmMenuOdr
             If intEqu > 0 Then
 
                 iniStrLeft = Mid(iniStr, 1, intEqu - 1)
-                iniStrRight = Mid(iniStr, intEqu + 1)
 
                 Select Case iniStrLeft
                     Case conAppSystem
